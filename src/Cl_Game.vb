@@ -109,7 +109,7 @@ Public Class Cl_Game
         End Get
     End Property
 
-    ReadOnly Property Player(ByVal playerNumber As Integer) As Cl_Player
+    Default ReadOnly Property Player(ByVal playerNumber As Integer) As Cl_Player
         Get
             Return ArrPlayer(playerNumber)
         End Get
@@ -117,7 +117,7 @@ Public Class Cl_Game
     ''' <summary>
     ''' Returns the first player with this name, or Nothing, so callers must check the result.
     ''' </summary>
-    ReadOnly Property Player(ByVal PlayerName As String) As Cl_Player
+    Default ReadOnly Property Player(ByVal PlayerName As String) As Cl_Player
         Get
             For Each item As Cl_Player In ArrPlayer
                 If item.Name = PlayerName Then

@@ -16,7 +16,7 @@ Public Class Cl_Player
     ''' Divides SumOfScores by NumOfScores and rounds to one decimal, with midpoints away from zero.
     ''' 301/3 gives 100.3 and 201/4 gives 50.3. Returns 0 unless both values are positive.
     ''' </summary>
-    ReadOnly Property GetAverage(Optional ByVal AveragePerDart As Boolean = False) As Decimal
+    Default ReadOnly Property GetAverage(ByVal AveragePerDart As Boolean) As Decimal
         Get
             If SumOfScores > 0 And NumOfScores > 0 Then
                 If Not AveragePerDart Then

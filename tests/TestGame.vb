@@ -1,0 +1,71 @@
+Imports System.Reflection
+
+''' <summary>
+''' Builds a game the way Sub Main does and types into Form1's dart boxes.
+''' </summary>
+Module TestGame
+
+    Function ProgramFile(ByVal name As String) As String
+        Return IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name)
+    End Function
+
+    Sub LoadColorsAndFinishes()
+        colorList = New Cl_Colors
+        colorList.readColorList(ProgramFile("DartColors.csv"))
+        colorList.selectColorSchema("Klassisch")
+        finishList = New Cl_FinishList
+        finishList.readLlist(ProgramFile("DartFinish.csv"))
+    End Sub
+
+    Function StartGame(ByVal names As String(), ByVal marked As String,
+                       Optional ByVal capture As Cl_Game.enuCaptureMode = Cl_Game.enuCaptureMode.PerSingleDartValue,
+                       Optional ByVal average As Cl_Game.enuAverageMode = Cl_Game.enuAverageMode.AveragePerWurf,
+                       Optional ByVal doubleOut As Boolean = False,
+                       Optional ByVal startValue As Integer = 501) As Form1
+        LoadColorsAndFinishes()
+        closeReason = EnuCloseReason.Normal
+        Dim box As New CheckedListBox
+        For Each name As String In names
+            box.Items.Add(name, name = marked)
+        Next
+        theGame = New Cl_Game(box, startValue, 3)
+        theGame.CaptureMode = capture
+        theGame.AverageMode = average
+        theGame.DoubleOut = doubleOut
+        initApp()
+        Dim form As New Form1
+        form.Show()
+        Return form
+    End Function
+
+    ''' <summary>
+    ''' Types the text into the box and presses the key, through the box's own KeyPress event.
+    ''' </summary>
+    Function Press(ByVal box As TextBox, ByVal text As String, Optional ByVal key As Char = ChrW(Keys.Enter)) As Boolean
+        box.Text = text
+        Dim e As New KeyPressEventArgs(key)
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, New Object() {e})
+        Return e.Handled
+    End Function
+
+    Sub Turn(ByVal form As Form1, ParamArray darts As Integer())
+        Dim boxes As TextBox() = {form.TB_Dart1, form.TB_Dart2, form.TB_Dart3}
+        For i As Integer = 0 To darts.Length - 1
+            Press(boxes(i), darts(i).ToString)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Closes the main window the way "Neue Spieler" does, so no question is asked.
+    ''' </summary>
+    Sub CloseForm(ByVal form As Form)
+        closeReason = EnuCloseReason.NewPlayers
+        form.Close()
+        closeReason = EnuCloseReason.Normal
+    End Sub
+
+    Function Cell(ByVal row As Integer, ByVal column As String) As Object
+        Return GameData.Rows(row)(column)
+    End Function
+
+End Module
