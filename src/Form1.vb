@@ -168,6 +168,7 @@ Public Class Form1
         'binding source is defined in the module
         DGV1.SuspendLayout()
         ' The grid must be bound before the columns below can be looked up by name.
+        GameData.Rows.Add(GameData.NewRow())
         DGV1.DataSource = GameData
 
         'hide columns for single points and set colors for the player columns
@@ -263,7 +264,7 @@ Public Class Form1
         ' player, the loser of the last game, begins.
         If losername = "" Then
             ' Set the start cell for new data 
-            DGV1.CurrentCell = DGV1.Rows(DGV1.NewRowIndex).Cells("Wurf " & theGame.getCurrentPLayer.Name)
+            DGV1.CurrentCell = DGV1.Rows(DGV1.RowCount - 1).Cells("Wurf " & theGame.getCurrentPLayer.Name)
             ' RowCount includes the new row used for input, so RowCount - 1 is the number of rows
             ' already entered.
             GroupBoxDarts.Text = abbreviateText(GroupBoxDarts.Width, Me.CreateGraphics, theGame.getCurrentPLayer.Name, GroupBoxDarts.Font, GroupBoxDarts.Width \ 3) & " " & (DGV1.RowCount - 1).ToString
@@ -272,7 +273,7 @@ Public Class Form1
             ' current player.
             theGame.setCurrentplayer = losername
             ' Set the start cell for new data
-            DGV1.CurrentCell = DGV1.Rows(DGV1.NewRowIndex).Cells("Wurf " & losername)
+            DGV1.CurrentCell = DGV1.Rows(DGV1.RowCount - 1).Cells("Wurf " & losername)
             GroupBoxDarts.Text = abbreviateText(GroupBoxDarts.Width, Me.CreateGraphics, losername, GroupBoxDarts.Font, GroupBoxDarts.Width \ 3) & " " & (DGV1.RowCount - 1).ToString
         End If
 
@@ -591,14 +592,14 @@ Public Class Form1
                     ' With single-dart entry the first dart is kept in D1, because the second and
                     ' third handlers add D1 (and D2) to their own dart to get Wurf and Punkte.
                     ' With total entry the D columns stay empty and hidden.
-                    DGV1.Rows(DGV1.NewRowIndex).Cells("D1 " & theGame.getCurrentPLayer.Name).Value = CInt(iNumb)
+                    DGV1.Rows(DGV1.RowCount - 1).Cells("D1 " & theGame.getCurrentPLayer.Name).Value = CInt(iNumb)
                 End If
 
                 'make database change 
-                DGV1.Rows(DGV1.NewRowIndex).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value = CInt(lP - iNumb)
+                DGV1.Rows(DGV1.RowCount - 1).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value = CInt(lP - iNumb)
                 'remember last status for bust situation
                 theGame.getCurrentPLayer.PointsAfterDarts = CInt(lP - iNumb)
-                DGV1.Rows(DGV1.NewRowIndex).Cells("Wurf " & theGame.getCurrentPLayer.Name).Value = CInt(iNumb)
+                DGV1.Rows(DGV1.RowCount - 1).Cells("Wurf " & theGame.getCurrentPLayer.Name).Value = CInt(iNumb)
 
                 'Adjust stand value if there is a control allocated
                 If Me.Controls.ContainsKey("TB_Stand_" & theGame.getCurrentPLayer.Name) Then
@@ -630,10 +631,11 @@ Public Class Form1
                     End If
                     displayAverage(theGame.getCurrentPLayer)
                     'accept the movement
-                    If isRowFilled(DGV1.Rows(DGV1.NewRowIndex)) Then
+                    If isRowFilled(DGV1.Rows(DGV1.RowCount - 1)) Then
                         ' The row is committed only when every column that matters holds a value,
                         ' so a round is accepted as a whole once its last player has thrown.
                         GameData.AcceptChanges()
+                        GameData.Rows.Add(GameData.NewRow())
                     End If
                     ' After a bust the turn ends at once; the remaining darts of this player are
                     ' not entered.
@@ -643,7 +645,7 @@ Public Class Form1
                 End If
 
                 'set special sound : applause for 180
-                If CInt(DGV1.Rows(DGV1.NewRowIndex).Cells("Wurf " & theGame.getCurrentPLayer.Name).Value) = 180 Then
+                If CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("Wurf " & theGame.getCurrentPLayer.Name).Value) = 180 Then
                     ' 180 is the highest possible turn total and gets the short applause.
                     doApplause(SoundReason.other)
                 End If
@@ -652,7 +654,7 @@ Public Class Form1
                 displayAverage(theGame.getCurrentPLayer)
 
                 'check if checkout, say it and highlight stand 
-                If CInt(DGV1.Rows(DGV1.NewRowIndex).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value) = 0 Then
+                If CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value) = 0 Then
                     'play sound for finished
                     doApplause(SoundReason.finished)
                     'assess if there is a standanzeige for that user
@@ -682,8 +684,9 @@ Public Class Form1
                     showfinish(False)
                 Else
                     'accept the movement
-                    If isRowFilled(DGV1.Rows(DGV1.NewRowIndex)) Then
+                    If isRowFilled(DGV1.Rows(DGV1.RowCount - 1)) Then
                         GameData.AcceptChanges()
+                        GameData.Rows.Add(GameData.NewRow())
                     End If
                     nextPlayer()
                 End If
@@ -706,14 +709,14 @@ Public Class Form1
                 Dim lp As Integer = getLastPointsOfCurrentPlayer()
 
                 'make database change
-                DGV1.Rows(DGV1.NewRowIndex).Cells("D2 " & theGame.getCurrentPLayer.Name).Value = CInt(iNumb)
+                DGV1.Rows(DGV1.RowCount - 1).Cells("D2 " & theGame.getCurrentPLayer.Name).Value = CInt(iNumb)
                 ' Example: 100 left before the turn, D1 holds 20, this dart is 19: Punkte becomes
                 ' 61 and Wurf 39.
-                DGV1.Rows(DGV1.NewRowIndex).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value = CInt(lp - iNumb - CInt(DGV1.Rows(DGV1.NewRowIndex).Cells("D1 " & theGame.getCurrentPLayer.Name).Value))
+                DGV1.Rows(DGV1.RowCount - 1).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value = CInt(lp - iNumb - CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("D1 " & theGame.getCurrentPLayer.Name).Value))
                 ' PointsAfterDarts follows the remainder after every dart; findloser reads it when
                 ' a game ends.
-                theGame.getCurrentPLayer.PointsAfterDarts = CInt(DGV1.Rows(DGV1.NewRowIndex).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value)
-                DGV1.Rows(DGV1.NewRowIndex).Cells("Wurf " & theGame.getCurrentPLayer.Name).Value = CInt(iNumb + CInt(DGV1.Rows(DGV1.NewRowIndex).Cells("D1 " & theGame.getCurrentPLayer.Name).Value))
+                theGame.getCurrentPLayer.PointsAfterDarts = CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value)
+                DGV1.Rows(DGV1.RowCount - 1).Cells("Wurf " & theGame.getCurrentPLayer.Name).Value = CInt(iNumb + CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("D1 " & theGame.getCurrentPLayer.Name).Value))
 
 
 
@@ -742,8 +745,9 @@ Public Class Form1
                     End If
                     displayAverage(theGame.getCurrentPLayer)
                     'accept the movement
-                    If isRowFilled(DGV1.Rows(DGV1.NewRowIndex)) Then
+                    If isRowFilled(DGV1.Rows(DGV1.RowCount - 1)) Then
                         GameData.AcceptChanges()
+                        GameData.Rows.Add(GameData.NewRow())
                     End If
                     nextPlayer()
                     showfinish(False)
@@ -760,7 +764,7 @@ Public Class Form1
 
 
                 'check if checkout, say it and highlight stand 
-                If CInt(DGV1.Rows(DGV1.NewRowIndex).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value) = 0 Then
+                If CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value) = 0 Then
                     'play sound for finished
                     doApplause(SoundReason.finished)
                     If Me.Controls.ContainsKey("TB_Stand_" & theGame.getCurrentPLayer.Name) Then
@@ -800,12 +804,12 @@ Public Class Form1
                 'make database change
                 lp = getLastPointsOfCurrentPlayer()
 
-                DGV1.Rows(DGV1.NewRowIndex).Cells("D3 " & theGame.getCurrentPLayer.Name).Value = CInt(iNumb)
+                DGV1.Rows(DGV1.RowCount - 1).Cells("D3 " & theGame.getCurrentPLayer.Name).Value = CInt(iNumb)
                 ' Example: 100 left, D1 holds 20, D2 holds 19, this dart is 5: Punkte becomes 56
                 ' and Wurf 44.
-                DGV1.Rows(DGV1.NewRowIndex).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value = CInt(lp - iNumb - CInt(DGV1.Rows(DGV1.NewRowIndex).Cells("D1 " & theGame.getCurrentPLayer.Name).Value) - CInt(DGV1.Rows(DGV1.NewRowIndex).Cells("D2 " & theGame.getCurrentPLayer.Name).Value))
-                theGame.getCurrentPLayer.PointsAfterDarts = CInt(DGV1.Rows(DGV1.NewRowIndex).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value)
-                DGV1.Rows(DGV1.NewRowIndex).Cells("Wurf " & theGame.getCurrentPLayer.Name).Value = CInt(iNumb + CInt(DGV1.Rows(DGV1.NewRowIndex).Cells("D1 " & theGame.getCurrentPLayer.Name).Value) + CInt(DGV1.Rows(DGV1.NewRowIndex).Cells("D2 " & theGame.getCurrentPLayer.Name).Value))
+                DGV1.Rows(DGV1.RowCount - 1).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value = CInt(lp - iNumb - CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("D1 " & theGame.getCurrentPLayer.Name).Value) - CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("D2 " & theGame.getCurrentPLayer.Name).Value))
+                theGame.getCurrentPLayer.PointsAfterDarts = CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value)
+                DGV1.Rows(DGV1.RowCount - 1).Cells("Wurf " & theGame.getCurrentPLayer.Name).Value = CInt(iNumb + CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("D1 " & theGame.getCurrentPLayer.Name).Value) + CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("D2 " & theGame.getCurrentPLayer.Name).Value))
 
                 'Adjust stand value if there is a control allocated
                 If Me.Controls.ContainsKey("TB_Stand_" & theGame.getCurrentPLayer.Name) Then
@@ -836,8 +840,9 @@ Public Class Form1
                     End If
                     displayAverage(theGame.getCurrentPLayer)
                     'accept the movement
-                    If isRowFilled(DGV1.Rows(DGV1.NewRowIndex)) Then
+                    If isRowFilled(DGV1.Rows(DGV1.RowCount - 1)) Then
                         GameData.AcceptChanges()
+                        GameData.Rows.Add(GameData.NewRow())
                     End If
 
                     nextPlayer()
@@ -846,7 +851,7 @@ Public Class Form1
                     Exit Sub
                 End If
 
-                If CInt(DGV1.Rows(DGV1.NewRowIndex).Cells("Wurf " & theGame.getCurrentPLayer.Name).Value) = 180 Then
+                If CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("Wurf " & theGame.getCurrentPLayer.Name).Value) = 180 Then
                     doApplause(SoundReason.other)
                 End If
                 'adjust average indication
@@ -857,7 +862,7 @@ Public Class Form1
                 displayAverage(theGame.getCurrentPLayer)
 
                 'check if checkout, say it and highlight stand 
-                If CInt(DGV1.Rows(DGV1.NewRowIndex).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value) = 0 Then
+                If CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value) = 0 Then
                     'play sound for finished
                     doApplause(SoundReason.finished)
                     If Me.Controls.ContainsKey("TB_Stand_" & theGame.getCurrentPLayer.Name) Then
@@ -875,8 +880,9 @@ Public Class Form1
                     End If
                 End If
                 'accept the movement
-                If isRowFilled(DGV1.Rows(DGV1.NewRowIndex)) Then
+                If isRowFilled(DGV1.Rows(DGV1.RowCount - 1)) Then
                     GameData.AcceptChanges()
+                    GameData.Rows.Add(GameData.NewRow())
                 End If
 
                 'get new player and new cell
@@ -909,7 +915,7 @@ Public Class Form1
         ' the cell, the colours and the title.
         theGame.setNextPLayer()
         ' set datagridview cell to the next player
-        DGV1.CurrentCell = DGV1.Rows(DGV1.NewRowIndex).Cells("Wurf " & theGame.getCurrentPLayer.Name)
+        DGV1.CurrentCell = DGV1.Rows(DGV1.RowCount - 1).Cells("Wurf " & theGame.getCurrentPLayer.Name)
 
         'reset all textboxes of darts to empty and set new backcolor
         TB_Dart1.Text = ""
@@ -938,7 +944,7 @@ Public Class Form1
         ' double-out mode, since 1 cannot be finished on a double. The Punkte cell of the input
         ' row must already hold the new remainder, which is why every key handler writes it before
         ' calling this.
-        If (CInt(DGV1.Rows(DGV1.NewRowIndex).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value) < 0) Or (CInt(DGV1.Rows(DGV1.NewRowIndex).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value) = 1 And theGame.DoubleOut) Then
+        If (CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value) < 0) Or (CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value) = 1 And theGame.DoubleOut) Then
 
             ' Every cell of the current player's columns in the input row is zeroed, and Punkte is
             ' set back to lastPoints on each pass, so the zeroing of the Punkte column itself
@@ -947,11 +953,11 @@ Public Class Form1
             Dim iWurf As Integer = 0
             'reset all to zero
             For iGameCount As Integer = iWurf To DGV1.Columns.Count - 1
-                If DGV1.Rows(DGV1.NewRowIndex).Cells(iGameCount).OwningColumn.Name.EndsWith(theGame.getCurrentPLayer.Name) Then
-                    DGV1.Rows(DGV1.NewRowIndex).Cells(iGameCount).Value = 0
+                If DGV1.Rows(DGV1.RowCount - 1).Cells(iGameCount).OwningColumn.Name.EndsWith(theGame.getCurrentPLayer.Name) Then
+                    DGV1.Rows(DGV1.RowCount - 1).Cells(iGameCount).Value = 0
                 End If
                 'restore the points before the turn
-                DGV1.Rows(DGV1.NewRowIndex).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value = lastPoints
+                DGV1.Rows(DGV1.RowCount - 1).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value = lastPoints
 
             Next
 
@@ -1000,12 +1006,12 @@ Public Class Form1
             lP = getLastPointsOfCurrentPlayer()
         Else
             'for user input
-            If IsDBNull(DGV1.Rows(DGV1.NewRowIndex).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value) Then
+            If IsDBNull(DGV1.Rows(DGV1.RowCount - 1).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value) Then
                 ' While that cell is still empty nothing is looked up and the last suggestion
                 ' stays in the box.
                 Exit Sub
             Else
-                lP = CInt(DGV1.Rows(DGV1.NewRowIndex).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value)
+                lP = CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value)
             End If
 
         End If
