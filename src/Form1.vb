@@ -354,6 +354,12 @@ Public Class Form1
         DGV1.DefaultCellStyle.ForeColor = Color.Black
         DGV1.ColumnHeadersDefaultCellStyle.Font = myFont
         DGV1.ColumnHeadersDefaultCellStyle.ForeColor = Color.Black
+        ' Mono does not fit rows and headers to a new font and draws no text they cannot hold.
+        DGV1.RowTemplate.Height = myFont.Height + 6
+        DGV1.ColumnHeadersHeight = DGV1.RowTemplate.Height
+        For Each row As DataGridViewRow In DGV1.Rows
+            row.Height = DGV1.RowTemplate.Height
+        Next
 
         'set GroupBoxDarts
         GroupBoxDarts.Font = myFont
