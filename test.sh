@@ -9,7 +9,7 @@ fi
 dotnet build tests/DartCount.Tests.vbproj -c Release
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 set +e
-xvfb-run -a mono "$runner" tests/bin/Release/net48/DartCount.Tests.dll -parallel none | tee /tmp/dartcount-tests.log
+timeout 900 xvfb-run -a mono "$runner" tests/bin/Release/net48/DartCount.Tests.dll -parallel none | tee /tmp/dartcount-tests.log
 status=${PIPESTATUS[0]}
 set -e
 # The plain closing line: N passed, N failed.

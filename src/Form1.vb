@@ -672,6 +672,8 @@ Public Class Form1
                     'accept the game otherwise question stand
                     If endGame(theGame.getCurrentPLayer.Name) Then
                         Me.Close()
+                        ' A closed form has no grid left to book into.
+                        If IsDisposed Then Exit Sub
                     Else
                         ' When endGame returns False a new game has already been set up inside it,
                         ' so the handler must stop here; going on would book this turn into the
@@ -780,6 +782,8 @@ Public Class Form1
                     'accept the game otherwise question stand
                     If endGame(theGame.getCurrentPLayer.Name) Then
                         Me.Close()
+                        ' A closed form has no grid left to book into.
+                        If IsDisposed Then Exit Sub
                     Else
                         ' Same as after the first dart: the new game is already set up, so nothing
                         ' more may be booked.
@@ -877,6 +881,8 @@ Public Class Form1
                     'accept the game otherwise question stand
                     If endGame(theGame.getCurrentPLayer.Name) Then
                         Me.Close()
+                        ' A closed form has no grid left to book into.
+                        If IsDisposed Then Exit Sub
 
                     Else
                         ' Same as after the first dart: the new game is already set up, so nothing
@@ -967,6 +973,8 @@ Public Class Form1
 
             Next
 
+            ' findloser reads the remainder from here, so it goes back too.
+            theGame.getCurrentPLayer.PointsAfterDarts = lastPoints
             If Me.Controls.ContainsKey("TB_Stand_" & theGame.getCurrentPLayer.Name) Then
                 DirectCast(Me.Controls("TB_Stand_" & theGame.getCurrentPLayer.Name), TextBox).Text = lastPoints.ToString
             End If

@@ -1,3 +1,4 @@
+Imports System.Collections.Generic
 Imports System.Reflection
 
 ''' <summary>
@@ -63,6 +64,33 @@ Module TestGame
         form.Close()
         closeReason = EnuCloseReason.Normal
     End Sub
+
+    ''' <summary>
+    ''' Answers the modal windows that open next, in turn: each action gets one window and must
+    ''' close it. Actions record what they see; asserts belong after the call that opened them.
+    ''' </summary>
+    Function Answer(ParamArray answers As Action(Of Form)()) As Timer
+        Dim pending As New Queue(Of Action(Of Form))(answers)
+        Dim answered As New List(Of Form)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick,
+            Sub()
+                For Each window As Form In Application.OpenForms
+                    If window.Modal AndAlso Not answered.Contains(window) Then
+                        answered.Add(window)
+                        pending.Dequeue()(window)
+                        Exit For
+                    End If
+                Next
+                If pending.Count = 0 Then timer.Stop()
+            End Sub
+        timer.Start()
+        Return timer
+    End Function
+
+    Function Reply(ByVal result As DialogResult) As Action(Of Form)
+        Return Sub(window) window.DialogResult = result
+    End Function
 
     Function Cell(ByVal row As Integer, ByVal column As String) As Object
         Return GameData.Rows(row)(column)
