@@ -166,12 +166,13 @@ Public Class Cl_Game
 
     ''' <summary>
     ''' Checked names come first, in list order, all with PlayerNumber 0. Unchecked names follow,
-    ''' numbered from 1. For example, A (checked), B, C (checked), D gives the order A, C, B, D with
-    ''' numbers 0, 0, 1, 2. The player at index 0 begins.
+    ''' numbered from 1, or from 0 when no name is checked. For example, A (checked), B,
+    ''' C (checked), D gives the order A, C, B, D with numbers 0, 0, 1, 2. The player at index 0
+    ''' begins.
     ''' </summary>
     Public Sub New(ByRef UserNames As CheckedListBox, _
                    ByVal startvalue As Integer, ByVal legs As Integer)
-        Dim ordinal As Integer = 1
+        Dim ordinal As Integer = Math.Min(1, UserNames.CheckedItems.Count)
         ArrPlayer = New Collection(Of Cl_Player)
         For i = 0 To UserNames.Items.Count - 1
             If UserNames.GetItemChecked(i) Then

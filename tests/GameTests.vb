@@ -197,6 +197,7 @@ Public Class GameTests
             Assert.Equal(2, GameData.Rows.Count)
             Assert.Equal(40, Cell(0, "Punkte Solo"))
             Assert.Equal("Solo", theGame.getCurrentPLayer.Name)
+            Assert.Equal(form.DGV1.Left, form.Controls("TB_Stand_Solo").Left)
             Answer(Sub(dialog) DirectCast(dialog, Form_DlgEndGame).CMD_NewGame.PerformClick())
             Turn(form, 20, 20)
             Assert.Equal("100", form.Controls("TB_Stand_Solo").Text)
