@@ -9,6 +9,8 @@ fi
 dotnet build tests/DartCount.Tests.vbproj -c Release
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 set +e
+# The settings and colours the tests keep go to a folder of their own.
+export XDG_DATA_HOME="$(mktemp -d)" XDG_CONFIG_HOME="$(mktemp -d)"
 timeout 900 xvfb-run -a mono "$runner" tests/bin/Release/net48/DartCount.Tests.dll -parallel none | tee /tmp/dartcount-tests.log
 status=${PIPESTATUS[0]}
 set -e

@@ -53,7 +53,7 @@ Public Class Form1
             Next
             'loop over items (controls) of groupboxSchnitt and check if the control is a textbox and has to be adjusted
             For Each tbAverage As Control In GroupBoxSchnitt.Controls
-                If TypeOf tbAverage Is TextBox Then
+                If TypeOf tbAverage Is TextBox AndAlso tbAverage.Name.EndsWith(player.Name) Then
                     DirectCast(tbAverage, TextBox).BackColor = player.BackColor
                     DirectCast(tbAverage, TextBox).ForeColor = colorList.getFontColor(Color.Red)
                 End If

@@ -6,6 +6,10 @@ Imports System.Reflection
 ''' </summary>
 Module TestGame
 
+    Function Settings() As Global.DartCount.My.MySettings
+        Return Global.DartCount.My.MySettings.Default
+    End Function
+
     Function ProgramFile(ByVal name As String) As String
         Return IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name)
     End Function
