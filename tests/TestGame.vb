@@ -53,6 +53,10 @@ Module TestGame
         Return e.Handled
     End Function
 
+    Sub RaiseDoubleClick(ByVal control As Control)
+        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, New Object() {EventArgs.Empty})
+    End Sub
+
     Sub Turn(ByVal form As Form1, ParamArray darts As Integer())
         Dim boxes As TextBox() = {form.TB_Dart1, form.TB_Dart2, form.TB_Dart3}
         For i As Integer = 0 To darts.Length - 1
@@ -82,7 +86,9 @@ Module TestGame
                 For Each window As Form In Application.OpenForms
                     If window.Modal AndAlso Not answered.Contains(window) Then
                         answered.Add(window)
-                        pending.Dequeue()(window)
+                        ' Run outside the tick, so that a window the action opens can be answered too.
+                        Dim action As Action(Of Form) = pending.Dequeue()
+                        window.BeginInvoke(New MethodInvoker(Sub() action(window)))
                         Exit For
                     End If
                 Next

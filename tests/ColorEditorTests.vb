@@ -1,0 +1,178 @@
+Public Class ColorEditorTests
+
+    Private Shared Function OpenEditor() As Form_Dlg_EditColorSchema
+        LoadColorsAndFinishes()
+        Dim editor As New Form_Dlg_EditColorSchema
+        editor.Show()
+        Return editor
+    End Function
+
+    Private Shared Function Listed(ByVal editor As Form_Dlg_EditColorSchema) As String()
+        Return editor.ListBoxSchemaColors.Items.Cast(Of String)().ToArray()
+    End Function
+
+    <Fact>
+    Public Sub SwitchingSchemaAndTextColour()
+        Dim editor As Form_Dlg_EditColorSchema = OpenEditor()
+        Try
+            Assert.Equal(Settings.ColorNames.Count, editor.ComboSchemaTextColor.Items.Count)
+            editor.ComboSchema.SelectedItem = "Nacht"
+            Assert.Equal({"Mitternacht", "Weinrot", "Tanne", "Indigo"}, Listed(editor))
+            Assert.Equal("White", editor.ComboSchemaTextColor.SelectedItem.ToString)
+            editor.ComboSchemaTextColor.SelectedItem = KnownColor.Yellow
+            Assert.Equal(Color.Yellow, colorList.getCurrentColorSchema.FontColor)
+            Assert.Equal(Color.Yellow, editor.LineShape1.BorderColor)
+        Finally
+            editor.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EditingAColourPreviewsLiveAndKeepsOrRestoresIt()
+        Dim editor As Form_Dlg_EditColorSchema = OpenEditor()
+        Dim schema As Cl_Colors.Cl_DartColorSchema = colorList.getCurrentColorSchema
+        Dim preview As Color
+        Try
+            editor.ListBoxSchemaColors.SelectedIndex = 0
+            Answer(Sub(dialog)
+                       Dim edit As Form_Dlg_EditColor = DirectCast(dialog, Form_Dlg_EditColor)
+                       edit.TrackBarLight.Value = 228
+                       preview = schema.ColorCollection(0).BackColor
+                       edit.TextBoxNewColor.Text = "Wiese"
+                       edit.CmdOK.PerformClick()
+                   End Sub)
+            RaiseDoubleClick(editor.ListBoxSchemaColors)
+            Assert.Equal(Color.FromArgb(134, 228, 134), preview)
+            Assert.Equal("Wiese", schema.ColorCollection(0).ColorName)
+            Assert.Equal(Color.FromArgb(134, 228, 134), schema.ColorCollection(0).BackColor)
+            Assert.True(colorList.ColorsChanged)
+
+            Answer(Sub(dialog)
+                       Dim edit As Form_Dlg_EditColor = DirectCast(dialog, Form_Dlg_EditColor)
+                       edit.TrackBarRed.Value = 0
+                       preview = schema.ColorCollection(0).BackColor
+                       edit.CmdCancel.PerformClick()
+                   End Sub)
+            editor.ListBoxSchemaColors.SelectedIndex = 0
+            RaiseDoubleClick(editor.ListBoxSchemaColors)
+            Assert.Equal(Color.FromArgb(0, 228, 134), preview)
+            Assert.Equal(Color.FromArgb(134, 228, 134), schema.ColorCollection(0).BackColor)
+        Finally
+            editor.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NewDeleteAndDragReorderColours()
+        Dim editor As Form_Dlg_EditColorSchema = OpenEditor()
+        Try
+            editor.CMD_NewColor.PerformClick()
+            editor.CMD_NewColor.PerformClick()
+            Assert.Equal({"Hellgrün", "Hellblau", "Sand", "Rosa", "Neue Farbe"}, Listed(editor))
+            editor.ListBoxSchemaColors.SelectedIndex = 4
+            editor.CMD_DeleteColor.PerformClick()
+            Assert.Equal({"Hellgrün", "Hellblau", "Sand", "Rosa"}, Listed(editor))
+
+            editor.ListBoxSchemaColors.SelectedIndex = 3
+            Dim target As Rectangle = editor.ListBoxSchemaColors.GetItemRectangle(1)
+            Dim drop As Point = editor.ListBoxSchemaColors.PointToScreen(New Point(target.X + 5, target.Y + 5))
+            Dim e As New DragEventArgs(New DataObject("Rosa"), 0, drop.X, drop.Y, DragDropEffects.Move, DragDropEffects.Move)
+            GetType(ListBox).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(editor.ListBoxSchemaColors, New Object() {e})
+            Assert.Equal({"Hellgrün", "Rosa", "Hellblau", "Sand"}, Listed(editor))
+        Finally
+            editor.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NewSchemaRefusesANameInUseAndDeleteRemovesIt()
+        Dim editor As Form_Dlg_EditColorSchema = OpenEditor()
+        Dim refused As Boolean = False
+        Try
+            editor.CMD_NewSchema.PerformClick()
+            Assert.True(editor.PanelNeuerSchemaname.Visible)
+            editor.TextBoxNeuerSchemaName.Text = "Nacht"
+            Answer(Sub(message)
+                       refused = True
+                       message.DialogResult = DialogResult.OK
+                   End Sub)
+            editor.CMD_NeuerSchemaNameOK.PerformClick()
+            Assert.True(refused)
+            Assert.Equal(2, colorList.ColorSchemas.Count)
+
+            editor.CMD_NewSchema.PerformClick()
+            editor.TextBoxNeuerSchemaName.Text = "Bunt"
+            editor.CMD_NeuerSchemaNameOK.PerformClick()
+            Assert.Equal("Bunt", editor.ComboSchema.SelectedItem)
+            Assert.Equal({"Farbe 1", "Farbe 2", "Farbe 3", "Farbe 4"}, Listed(editor))
+
+            editor.CMD_DeleteSchema.PerformClick()
+            Assert.False(colorList.colorSchemasContains("Bunt"))
+            Assert.Equal({"Klassisch", "Nacht"}, editor.ComboSchema.Items.Cast(Of String)().ToArray())
+        Finally
+            editor.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EditMenuOpensTheEditorAndListsTheSchemasAfterwards()
+        Dim form As Form1 = StartGame({"Anna", "Bert"}, "Anna")
+        Dim resetShown As Boolean = True
+        Try
+            Answer(Sub(dialog)
+                       Dim editor As Form_Dlg_EditColorSchema = DirectCast(dialog, Form_Dlg_EditColorSchema)
+                       resetShown = editor.CMD_ResetColors.Visible
+                       editor.CMD_NewSchema.PerformClick()
+                       editor.TextBoxNeuerSchemaName.Text = "Bunt"
+                       editor.CMD_NeuerSchemaNameOK.PerformClick()
+                       editor.CMD_CloseForm.PerformClick()
+                   End Sub)
+            form.ToolStripMenuItemColors.DropDownItems("Klassisch").PerformClick()
+            form.ToolStripMenuItemColors.DropDownItems(3).PerformClick()
+            Assert.False(resetShown)
+            Assert.True(form.ToolStripMenuItemColors.DropDownItems.ContainsKey("Bunt"))
+            Assert.Equal("Klassisch", colorList.getCurrentColorSchema.SchemaName)
+        Finally
+            CloseForm(form)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ResetIsOfferedWithCustomColoursAndMarksThemForDeletion()
+        Dim form As Form1 = StartGame({"Anna", "Bert"}, "Anna")
+        Dim resetShown As Boolean = False
+        usingCustomColors = True
+        Try
+            Answer(Sub(dialog)
+                       Dim editor As Form_Dlg_EditColorSchema = DirectCast(dialog, Form_Dlg_EditColorSchema)
+                       resetShown = editor.CMD_ResetColors.Visible
+                       editor.CMD_ResetColors.PerformClick()
+                   End Sub,
+                   Reply(DialogResult.Yes))
+            form.ToolStripMenuItemColors.DropDownItems(3).PerformClick()
+            Assert.True(resetShown)
+            Assert.True(deleteUserColors)
+        Finally
+            usingCustomColors = False
+            deleteUserColors = False
+            CloseForm(form)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PlayersTakeTheSchemaColoursInTurnAgainFromTheFirst()
+        Dim form As Form1 = StartGame({"Anna", "Bert", "Carl"}, "Anna")
+        Try
+            Dim klassisch As Cl_Colors.Cl_DartColorSchema = colorList.getCurrentColorSchema
+            Assert.Equal(klassisch.ColorCollection(2).BackColor, theGame("Carl").BackColor)
+            form.ToolStripMenuItemColors.DropDownItems("Nacht").PerformClick()
+            Dim nacht As Cl_Colors.Cl_DartColorSchema = colorList.getCurrentColorSchema
+            For i As Integer = 0 To 2
+                Assert.Equal(nacht.ColorCollection(i).BackColor, theGame(i).BackColor)
+            Next
+        Finally
+            CloseForm(form)
+        End Try
+    End Sub
+
+End Class
