@@ -7,7 +7,7 @@ if ! command -v mono >/dev/null || ! command -v xvfb-run >/dev/null; then
     DEBIAN_FRONTEND=noninteractive apt-get install -y mono-complete xvfb xauth
 fi
 dotnet build tests/DartCount.Tests.vbproj -c Release
-runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
+runner=tests/bin/Release/net48/xunit.console.exe
 set +e
 # The settings and colours the tests keep go to a folder of their own.
 export XDG_DATA_HOME="$(mktemp -d)" XDG_CONFIG_HOME="$(mktemp -d)"

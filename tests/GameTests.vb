@@ -1,5 +1,3 @@
-Imports System.Collections.Generic
-
 Public Class GameTests
 
     Private Shared Function Player(ByVal name As String) As Cl_Player

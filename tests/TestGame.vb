@@ -1,4 +1,3 @@
-Imports System.Collections.Generic
 Imports System.Reflection
 
 ''' <summary>
@@ -11,7 +10,7 @@ Module TestGame
     End Function
 
     Function ProgramFile(ByVal name As String) As String
-        Return IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name)
+        Return IO.Path.Combine(Application.StartupPath, name)
     End Function
 
     Sub LoadColorsAndFinishes()
@@ -53,6 +52,16 @@ Module TestGame
         Return e.Handled
     End Function
 
+    ''' <summary>
+    ''' Types a name into the setup dialog's combo box and presses Enter there.
+    ''' </summary>
+    Sub TypeName(ByVal setupDialog As DialogInitGame, ByVal name As String)
+        setupDialog.ComboBoxPlayerNames.Focus()
+        setupDialog.ComboBoxPlayerNames.Text = name
+        Dim e As New KeyPressEventArgs(ControlChars.Cr)
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(setupDialog, New Object() {e})
+    End Sub
+
     Sub RaiseDoubleClick(ByVal control As Control)
         GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, New Object() {EventArgs.Empty})
     End Sub
@@ -74,17 +83,17 @@ Module TestGame
     End Sub
 
     ''' <summary>
-    ''' Answers the modal windows that open next, in turn: each action gets one window and must
+    ''' Answers the windows that open next, in turn: each action gets one window and must
     ''' close it. Actions record what they see; asserts belong after the call that opened them.
     ''' </summary>
     Function Answer(ParamArray answers As Action(Of Form)()) As Timer
         Dim pending As New Queue(Of Action(Of Form))(answers)
-        Dim answered As New List(Of Form)
+        Dim answered As New List(Of Form)(Application.OpenForms.Cast(Of Form))
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick,
             Sub()
                 For Each window As Form In Application.OpenForms
-                    If window.Modal AndAlso Not answered.Contains(window) Then
+                    If window.Visible AndAlso Not answered.Contains(window) Then
                         answered.Add(window)
                         ' Run outside the tick, so that a window the action opens can be answered too.
                         Dim action As Action(Of Form) = pending.Dequeue()
