@@ -167,7 +167,8 @@ Public Class Form1
         'set the datagridview
         'binding source is defined in the module
         DGV1.SuspendLayout()
-        ' The grid must be bound before the columns below can be looked up by name.
+        ' The grid must be bound before the columns below can be looked up by name. Its last row,
+        ' a real row of GameData, takes the input of the round.
         GameData.Rows.Add(GameData.NewRow())
         DGV1.DataSource = GameData
 
@@ -1164,6 +1165,10 @@ Public Class Form1
 
 #End Region
 
+    Private Sub TB_Dart1_PreviewKeyDown(ByVal sender As Object, ByVal e As PreviewKeyDownEventArgs) Handles TB_Dart1.PreviewKeyDown
+        ' Tab books the first dart like Enter, so it must reach KeyPress instead of moving the focus.
+        If e.KeyCode = Keys.Tab Then e.IsInputKey = True
+    End Sub
     Private Sub TB_Dart1_GotFocus(ByVal sender As Object, ByVal e As EventArgs) Handles TB_Dart1.GotFocus
         ' With single-dart entry the Punkte cell of the input row is used; at the start of a turn
         ' it is empty, so the suggestion shown by nextPlayer stays. With total entry the table

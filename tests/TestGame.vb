@@ -47,6 +47,12 @@ Module TestGame
     ''' </summary>
     Function Press(ByVal box As TextBox, ByVal text As String, Optional ByVal key As Char = ChrW(Keys.Enter)) As Boolean
         box.Text = text
+        If key = ControlChars.Tab Then
+            ' Tab reaches KeyPress only as an input key; otherwise it just moves the focus.
+            Dim preview As New PreviewKeyDownEventArgs(Keys.Tab)
+            GetType(Control).GetMethod("OnPreviewKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, New Object() {preview})
+            If Not preview.IsInputKey Then Return False
+        End If
         Dim e As New KeyPressEventArgs(key)
         GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, New Object() {e})
         Return e.Handled
