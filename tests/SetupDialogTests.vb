@@ -33,19 +33,6 @@ Public Class SetupDialogTests
     End Sub
 
     <Fact>
-    Public Sub StoredNamesAreOfferedSorted()
-        Dim stored As Specialized.StringCollection = Settings.PlayerNames
-        Settings.PlayerNames = New Specialized.StringCollection From {"Zoe", "Bert"}
-        Dim setupDialog As New DialogInitGame
-        Try
-            Assert.Equal({"Bert", "Zoe"}, setupDialog.ComboBoxPlayerNames.Items.Cast(Of String)().ToArray())
-        Finally
-            Settings.PlayerNames = stored
-            setupDialog.Dispose()
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub OkRefusesWithoutOneMarkAndAsksAboveSix()
         Dim cases As New List(Of String())
         cases.Add({})

@@ -19,15 +19,24 @@ End Class
 Public Class WindowTests
 
     <Fact>
-    Public Sub HelpOpensWithTheShippedPageAddress()
-        showHelp()
-        Dim help As Form = Application.OpenForms.OfType(Of Form_HelpBrowser)().Single()
+    Public Sub HelpOpensFromTheMenuAndTheSetupWithTheShippedPage()
+        Dim form As Form1 = StartGame({"Anna", "Bert"}, "Anna")
+        Dim setupDialog As New DialogInitGame
         Try
-            Dim address As New Uri(CStr(help.Tag))
-            Assert.True(address.IsFile)
-            Assert.Equal("DartCountHilfe.html", IO.Path.GetFileName(address.LocalPath))
+            form.ToolStripMenuItem2.PerformClick()
+            setupDialog.Show()
+            setupDialog.Button1.PerformClick()
+            Dim helpWindows As Form_HelpBrowser() = Application.OpenForms.OfType(Of Form_HelpBrowser)().ToArray()
+            Assert.Equal(2, helpWindows.Length)
+            For Each help As Form_HelpBrowser In helpWindows
+                Dim address As New Uri(CStr(help.Tag))
+                Assert.True(IO.File.Exists(address.LocalPath))
+                Assert.Equal("DartCountHilfe.html", IO.Path.GetFileName(address.LocalPath))
+                help.Close()
+            Next
         Finally
-            help.Close()
+            setupDialog.Close()
+            CloseForm(form)
         End Try
     End Sub
 
