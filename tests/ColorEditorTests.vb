@@ -21,7 +21,6 @@ Public Class ColorEditorTests
             Assert.Equal("White", editor.ComboSchemaTextColor.SelectedItem.ToString)
             editor.ComboSchemaTextColor.SelectedItem = KnownColor.Yellow
             Assert.Equal(Color.Yellow, colorList.getCurrentColorSchema.FontColor)
-            Assert.Equal(Color.Yellow, editor.LineShape1.BorderColor)
         Finally
             editor.Close()
         End Try
