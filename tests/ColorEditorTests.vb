@@ -40,7 +40,7 @@ Public Class ColorEditorTests
                        edit.TextBoxNewColor.Text = "Wiese"
                        edit.CmdOK.PerformClick()
                    End Sub)
-            RaiseDoubleClick(editor.ListBoxSchemaColors)
+            Raise(editor.ListBoxSchemaColors, "OnDoubleClick", EventArgs.Empty)
             Assert.Equal(Color.FromArgb(134, 228, 134), preview)
             Assert.Equal("Wiese", schema.ColorCollection(0).ColorName)
             Assert.Equal(Color.FromArgb(134, 228, 134), schema.ColorCollection(0).BackColor)
@@ -53,7 +53,7 @@ Public Class ColorEditorTests
                        edit.CmdCancel.PerformClick()
                    End Sub)
             editor.ListBoxSchemaColors.SelectedIndex = 0
-            RaiseDoubleClick(editor.ListBoxSchemaColors)
+            Raise(editor.ListBoxSchemaColors, "OnDoubleClick", EventArgs.Empty)
             Assert.Equal(Color.FromArgb(0, 228, 134), preview)
             Assert.Equal(Color.FromArgb(134, 228, 134), schema.ColorCollection(0).BackColor)
         Finally
@@ -76,7 +76,7 @@ Public Class ColorEditorTests
             Dim target As Rectangle = editor.ListBoxSchemaColors.GetItemRectangle(1)
             Dim drop As Point = editor.ListBoxSchemaColors.PointToScreen(New Point(target.X + 5, target.Y + 5))
             Dim e As New DragEventArgs(New DataObject("Rosa"), 0, drop.X, drop.Y, DragDropEffects.Move, DragDropEffects.Move)
-            GetType(ListBox).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(editor.ListBoxSchemaColors, New Object() {e})
+            Raise(editor.ListBoxSchemaColors, "OnDragDrop", e)
             Assert.Equal({"Hellgrün", "Rosa", "Hellblau", "Sand"}, Listed(editor))
         Finally
             editor.Close()

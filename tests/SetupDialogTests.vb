@@ -24,8 +24,7 @@ Public Class SetupDialogTests
             setupDialog.ComboBoxPlayerNames.SelectedItem = "Dora"
             Assert.Equal({"Dora"}, Listed(setupDialog))
             setupDialog.CheckedListBoxPlayerNames.SelectedIndex = 0
-            Dim e As New KeyEventArgs(Keys.Delete)
-            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(setupDialog.CheckedListBoxPlayerNames, New Object() {e})
+            Raise(setupDialog.CheckedListBoxPlayerNames, "OnKeyDown", New KeyEventArgs(Keys.Delete))
             Assert.Empty(Listed(setupDialog))
         Finally
             setupDialog.Close()

@@ -50,11 +50,11 @@ Module TestGame
         If key = ControlChars.Tab Then
             ' Tab reaches KeyPress only as an input key; otherwise it just moves the focus.
             Dim preview As New PreviewKeyDownEventArgs(Keys.Tab)
-            GetType(Control).GetMethod("OnPreviewKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, New Object() {preview})
+            Raise(box, "OnPreviewKeyDown", preview)
             If Not preview.IsInputKey Then Return False
         End If
         Dim e As New KeyPressEventArgs(key)
-        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, New Object() {e})
+        Raise(box, "OnKeyPress", e)
         Return e.Handled
     End Function
 
@@ -65,11 +65,14 @@ Module TestGame
         setupDialog.ComboBoxPlayerNames.Focus()
         setupDialog.ComboBoxPlayerNames.Text = name
         Dim e As New KeyPressEventArgs(ControlChars.Cr)
-        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(setupDialog, New Object() {e})
+        Raise(setupDialog, "OnKeyPress", e)
     End Sub
 
-    Sub RaiseDoubleClick(ByVal control As Control)
-        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, New Object() {EventArgs.Empty})
+    ''' <summary>
+    ''' Raises an event of the control through its own On... method, as a user's input does.
+    ''' </summary>
+    Sub Raise(ByVal control As Control, ByVal method As String, ByVal e As EventArgs)
+        control.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, New Object() {e})
     End Sub
 
     Sub Turn(ByVal form As Form1, ParamArray darts As Integer())
