@@ -1,9 +1,5 @@
 Public Class GameTests
 
-    Private Shared Function Player(ByVal name As String) As Cl_Player
-        Return theGame(name)
-    End Function
-
     <Fact>
     Public Sub PerDartTurnFillsTheRowAndPassesOn()
         Dim form As Form1 = StartGame({"Anna", "Bert"}, "Anna")
@@ -17,7 +13,7 @@ Public Class GameTests
             Assert.Equal(444, Cell(0, "Punkte Anna"))
             Assert.Equal("Bert", theGame.getCurrentPLayer.Name)
             Assert.Equal("", form.TB_Dart1.Text)
-            Assert.Equal(Player("Bert").BackColor, form.TB_Dart1.BackColor)
+            Assert.Equal(theGame("Bert").BackColor, form.TB_Dart1.BackColor)
             Assert.Equal("Bert 0", form.GroupBoxDarts.Text)
             Assert.Equal("57.0", form.GroupBoxSchnitt.Controls("TB_Schnitt_Value_Anna").Text)
         Finally
