@@ -630,7 +630,8 @@ Public Class Form1
                     If theGame.AverageMode = Cl_Game.enuAverageMode.AveragePerWurf Then
                         ' Per-turn mode counts the busted turn here, because with single-dart
                         ' entry the turn count would otherwise rise only after the third dart.
-                        theGame.getCurrentPLayer.NumOfScores += 1
+                        ' A turn typed as a whole was counted when it was booked.
+                        If theGame.CaptureMode = Cl_Game.enuCaptureMode.PerSingleDartValue Then theGame.getCurrentPLayer.NumOfScores += 1
                     Else
                         ' In per-dart mode the busted dart stays counted but its points are taken
                         ' back out of the sum, so it enters the average as a zero.

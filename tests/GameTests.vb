@@ -147,6 +147,18 @@ Public Class GameTests
     End Sub
 
     <Fact>
+    Public Sub PerWurfBustTypedAsAWholeCountsOnceInTheAverage()
+        Dim form As Form1 = StartGame({"Solo"}, "", Cl_Game.enuCaptureMode.PerAllDartValue, startValue:=170)
+        Try
+            Press(form.TB_Dart1, "180")
+            Press(form.TB_Dart1, "100")
+            Assert.Equal("140.0", form.GroupBoxSchnitt.Controls("TB_Schnitt_Value_Solo").Text)
+        Finally
+            CloseForm(form)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub NewPlayersClosesWithoutAsking()
         Dim form As Form1 = StartGame({"Anna", "Bert"}, "Anna")
         Dim question As Timer = Answer(Reply(DialogResult.Cancel))
