@@ -17,7 +17,7 @@ Public Class ColorEditorTests
         Try
             Assert.Equal(Settings.ColorNames.Count, editor.ComboSchemaTextColor.Items.Count)
             editor.ComboSchema.SelectedItem = "Nacht"
-            Assert.Equal({"Mitternacht", "Weinrot", "Tanne", "Indigo"}, Listed(editor))
+            Assert.Equal({"Stahlblau", "Seegrün", "Flieder", "Kupfer"}, Listed(editor))
             Assert.Equal("White", editor.ComboSchemaTextColor.SelectedItem.ToString)
             editor.ComboSchemaTextColor.SelectedItem = KnownColor.Yellow
             Assert.Equal(Color.Yellow, colorList.getCurrentColorSchema.FontColor)

@@ -1,6 +1,6 @@
 Public Class ColorTests
 
-    Private Shared ReadOnly Midnight As Color = Color.FromArgb(25, 25, 112)
+    Private Shared ReadOnly SteelBlue As Color = Color.FromArgb(70, 130, 180)
 
     <Fact>
     Public Sub PickingASchemaRecoloursTheWindowAndIsKept()
@@ -12,9 +12,9 @@ Public Class ColorTests
             Next
             Assert.Equal({"Klassisch", "Nacht", "", "Bearbeiten"}, names)
             form.ToolStripMenuItemColors.DropDownItems("Nacht").PerformClick()
-            Assert.Equal(Midnight, form.DGV1.Columns("Wurf Anna").DefaultCellStyle.BackColor)
-            Assert.Equal(Midnight, form.GroupBoxSchnitt.Controls("TB_Schnitt_Value_Anna").BackColor)
-            Assert.Equal(Color.FromArgb(139, 0, 0), form.GroupBoxSchnitt.Controls("TB_Schnitt_Value_Bert").BackColor)
+            Assert.Equal(SteelBlue, form.DGV1.Columns("Wurf Anna").DefaultCellStyle.BackColor)
+            Assert.Equal(SteelBlue, form.GroupBoxSchnitt.Controls("TB_Schnitt_Value_Anna").BackColor)
+            Assert.Equal(Color.FromArgb(46, 139, 87), form.GroupBoxSchnitt.Controls("TB_Schnitt_Value_Bert").BackColor)
             Assert.Equal(Color.White, form.MenuStrip1.ForeColor)
             Assert.Equal("Nacht", Settings.colorSchema)
         Finally
