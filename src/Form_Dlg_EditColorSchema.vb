@@ -137,6 +137,9 @@ Public Class Form_Dlg_EditColorSchema
                 ' new background.
                 ComboSchemaTextColor.ForeColor = textBrush.Color
 
+                ' Filling the editor and switching schemas select the schema's own colour, which
+                ' changes nothing.
+                If currentColorSchema.FontColor.ToKnownColor <> webColors(i) Then localColorList.ColorsChanged = True
                 currentColorSchema.FontColor = System.Drawing.Color.FromKnownColor(webColors(i))
                 ' The list is rebuilt because its items draw their names in the schema's font
                 ' colour.
@@ -234,6 +237,9 @@ Public Class Form_Dlg_EditColorSchema
         ziel = ListBoxSchemaColors.PointToClient(loc)
         'erster e ist screen.
         move = ListBoxSchemaColors.IndexFromPoint(ziel)
+        ' Mono's ListBox moves its selection along with the drag; the colour that moves is the one
+        ' whose name MouseDown handed over.
+        ListBoxSchemaColors.SelectedIndex = ListBoxSchemaColors.Items.IndexOf(e.Data.GetData(GetType(String)))
         If move = ListBoxSchemaColors.SelectedIndex Then Exit Sub
 
         geziehenObjekt = colorSchema.ColorCollection(ListBoxSchemaColors.SelectedIndex)
@@ -249,6 +255,7 @@ Public Class Form_Dlg_EditColorSchema
             ' B,A,C,D.
             colorSchema.ColorCollection.Insert(IIf(move > 0, move - 1, 0), geziehenObjekt)
         End If
+        localColorList.ColorsChanged = True
         fillListBoxSchemaColors()
     End Sub
 
@@ -329,6 +336,7 @@ Public Class Form_Dlg_EditColorSchema
 
     Private Sub CMD_DeleteSchema_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_DeleteSchema.Click
         localColorList.deleteColorSchema(ComboSchema.SelectedItem)
+        localColorList.ColorsChanged = True
         ComboSchema.Items.Clear()
         fillComboSchema()
         ComboSchema.Text = localColorList.getCurrentColorSchema.SchemaName

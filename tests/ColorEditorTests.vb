@@ -72,12 +72,36 @@ Public Class ColorEditorTests
             editor.CMD_DeleteColor.PerformClick()
             Assert.Equal({"Hellgrün", "Hellblau", "Sand", "Rosa"}, Listed(editor))
 
-            editor.ListBoxSchemaColors.SelectedIndex = 3
+            ' Mono's list has already moved its selection to the target when the drop comes.
+            editor.ListBoxSchemaColors.SelectedIndex = 1
             Dim target As Rectangle = editor.ListBoxSchemaColors.GetItemRectangle(1)
             Dim drop As Point = editor.ListBoxSchemaColors.PointToScreen(New Point(target.X + 5, target.Y + 5))
             Dim e As New DragEventArgs(New DataObject("Rosa"), 0, drop.X, drop.Y, DragDropEffects.Move, DragDropEffects.Move)
             Raise(editor.ListBoxSchemaColors, "OnDragDrop", e)
             Assert.Equal({"Hellgrün", "Rosa", "Hellblau", "Sand"}, Listed(editor))
+        Finally
+            editor.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TextColourReorderAndDeletedSchemaMarkTheListChangedButOpeningDoesNot()
+        Dim editor As Form_Dlg_EditColorSchema = OpenEditor()
+        Try
+            editor.ComboSchema.SelectedItem = "Nacht"
+            Assert.False(colorList.ColorsChanged)
+            editor.ComboSchemaTextColor.SelectedItem = KnownColor.Blue
+            Assert.True(colorList.ColorsChanged)
+
+            colorList.ColorsChanged = False
+            Dim target As Rectangle = editor.ListBoxSchemaColors.GetItemRectangle(0)
+            Dim drop As Point = editor.ListBoxSchemaColors.PointToScreen(New Point(target.X + 5, target.Y + 5))
+            Raise(editor.ListBoxSchemaColors, "OnDragDrop", New DragEventArgs(New DataObject("Kupfer"), 0, drop.X, drop.Y, DragDropEffects.Move, DragDropEffects.Move))
+            Assert.True(colorList.ColorsChanged)
+
+            colorList.ColorsChanged = False
+            editor.CMD_DeleteSchema.PerformClick()
+            Assert.True(colorList.ColorsChanged)
         Finally
             editor.Close()
         End Try
