@@ -925,6 +925,11 @@ Public Class Form1
 
     'handle all necessary stuff for next player
     Private Sub nextPlayer()
+        ' The stand of the player whose turn ends goes back to the normal font colour; a turn
+        ' typed as a whole or a bust never reaches the third dart, which does this too.
+        If Me.Controls.ContainsKey("TB_Stand_" & theGame.getCurrentPLayer.Name) Then
+            highLightTB_Stand(DirectCast(Controls("TB_Stand_" & theGame.getCurrentPLayer.Name), TextBox), True)
+        End If
         ' The next player must be set first, because every line below reads getCurrentPLayer for
         ' the cell, the colours and the title.
         theGame.setNextPLayer()

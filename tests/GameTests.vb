@@ -31,6 +31,8 @@ Public Class GameTests
             Assert.Equal(100, Cell(0, "Wurf Anna"))
             Assert.Equal(401, Cell(0, "Punkte Anna"))
             Assert.Equal("Bert", theGame.getCurrentPLayer.Name)
+            Assert.Equal(Color.Black, form.Controls("TB_Stand_Anna").ForeColor)
+            Assert.Equal(Color.DarkRed, form.Controls("TB_Stand_Bert").ForeColor)
         Finally
             CloseForm(form)
         End Try
