@@ -233,10 +233,11 @@ Public Class Form_Dlg_EditColorSchema
 
         loc = New Point(e.X, e.Y)
         ' DragEventArgs gives screen coordinates. IndexFromPoint needs client coordinates and
-        ' returns -1 below the last item.
+        ' returns -1 below the last item: that drop puts the colour at the end.
         ziel = ListBoxSchemaColors.PointToClient(loc)
         'erster e ist screen.
         move = ListBoxSchemaColors.IndexFromPoint(ziel)
+        If move < 0 Then move = ListBoxSchemaColors.Items.Count
         ' Mono's ListBox moves its selection along with the drag; the colour that moves is the one
         ' whose name MouseDown handed over.
         ListBoxSchemaColors.SelectedIndex = ListBoxSchemaColors.Items.IndexOf(e.Data.GetData(GetType(String)))

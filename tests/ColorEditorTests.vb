@@ -85,6 +85,21 @@ Public Class ColorEditorTests
     End Sub
 
     <Fact>
+    Public Sub DropBelowTheLastColourMovesItToTheEnd()
+        Dim editor As Form_Dlg_EditColorSchema = OpenEditor()
+        Try
+            Dim last As Rectangle = editor.ListBoxSchemaColors.GetItemRectangle(3)
+            Dim drop As Point = editor.ListBoxSchemaColors.PointToScreen(New Point(last.X + 5, last.Bottom + 5))
+            Raise(editor.ListBoxSchemaColors, "OnDragDrop", New DragEventArgs(New DataObject("Hellgrün"), 0, drop.X, drop.Y, DragDropEffects.Move, DragDropEffects.Move))
+            Assert.Equal({"Hellblau", "Sand", "Rosa", "Hellgrün"}, Listed(editor))
+            Assert.Equal(4, colorList.getCurrentColorSchema.ColorCollection.Count)
+            Assert.True(colorList.ColorsChanged)
+        Finally
+            editor.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TextColourReorderAndDeletedSchemaMarkTheListChangedButOpeningDoesNot()
         Dim editor As Form_Dlg_EditColorSchema = OpenEditor()
         Try
