@@ -34,24 +34,25 @@ Public Module modMain
         finishList.readLlist(IO.Path.Combine(Application.StartupPath, "DartFinish.csv"))
 
         Do
-            Dim dlg As New DialogInitGame
-            dlg.CheckBoxDoubleOut.Checked = My.Settings.DoubleOut
-            dlg.RadioPerDart.Checked = (My.Settings.AverageMode = Cl_Game.enuAverageMode.AveragePerDart)
-            dlg.RadioPerWurf.Checked = Not dlg.RadioPerDart.Checked
-            dlg.RadioCaptureAll.Checked = (My.Settings.CaptureMode = Cl_Game.enuCaptureMode.PerAllDartValue)
-            dlg.RadioCapturePerDart.Checked = Not dlg.RadioCaptureAll.Checked
-            If dlg.ShowDialog() <> DialogResult.OK Then Exit Do
+            Using dlg As New DialogInitGame
+                dlg.CheckBoxDoubleOut.Checked = My.Settings.DoubleOut
+                dlg.RadioPerDart.Checked = (My.Settings.AverageMode = Cl_Game.enuAverageMode.AveragePerDart)
+                dlg.RadioPerWurf.Checked = Not dlg.RadioPerDart.Checked
+                dlg.RadioCaptureAll.Checked = (My.Settings.CaptureMode = Cl_Game.enuCaptureMode.PerAllDartValue)
+                dlg.RadioCapturePerDart.Checked = Not dlg.RadioCaptureAll.Checked
+                If dlg.ShowDialog() <> DialogResult.OK Then Exit Do
 
-            Dim names As New Specialized.StringCollection
-            For Each name As String In dlg.ComboBoxPlayerNames.Items
-                names.Add(name)
-            Next
-            My.Settings.PlayerNames = names
+                Dim names As New Specialized.StringCollection
+                For Each name As String In dlg.ComboBoxPlayerNames.Items
+                    names.Add(name)
+                Next
+                My.Settings.PlayerNames = names
 
-            theGame = New Cl_Game(dlg.CheckedListBoxPlayerNames, CInt(dlg.TB_Startwert.Text), CInt(dlg.TB_Legs.Text))
-            theGame.DoubleOut = dlg.CheckBoxDoubleOut.Checked
-            theGame.AverageMode = IIf(dlg.RadioPerDart.Checked, Cl_Game.enuAverageMode.AveragePerDart, Cl_Game.enuAverageMode.AveragePerWurf)
-            theGame.CaptureMode = IIf(dlg.RadioCaptureAll.Checked, Cl_Game.enuCaptureMode.PerAllDartValue, Cl_Game.enuCaptureMode.PerSingleDartValue)
+                theGame = New Cl_Game(dlg.CheckedListBoxPlayerNames, CInt(dlg.TB_Startwert.Text), CInt(dlg.TB_Legs.Text))
+                theGame.DoubleOut = dlg.CheckBoxDoubleOut.Checked
+                theGame.AverageMode = IIf(dlg.RadioPerDart.Checked, Cl_Game.enuAverageMode.AveragePerDart, Cl_Game.enuAverageMode.AveragePerWurf)
+                theGame.CaptureMode = IIf(dlg.RadioCaptureAll.Checked, Cl_Game.enuCaptureMode.PerAllDartValue, Cl_Game.enuCaptureMode.PerSingleDartValue)
+            End Using
             theGame.savemode()
             initApp()
             Application.Run(New Form1)

@@ -32,8 +32,10 @@ Public Class MainTests
         Dim offered As String() = {}
         Dim captureAll As Boolean = False
         Dim doubleOut As Boolean = False
+        Dim setups As New List(Of Form)
         Answer(Sub(dialog)
                    Dim setupDialog As DialogInitGame = DirectCast(dialog, DialogInitGame)
+                   setups.Add(dialog)
                    setupDialog.RadioCaptureAll.Checked = True
                    setupDialog.CheckBoxDoubleOut.Checked = True
                    Setup(dialog, "Anna", "Bert")
@@ -45,6 +47,7 @@ Public Class MainTests
                End Sub,
                Sub(dialog)
                    Dim setupDialog As DialogInitGame = DirectCast(dialog, DialogInitGame)
+                   setups.Add(dialog)
                    offered = setupDialog.ComboBoxPlayerNames.Items.Cast(Of String)().ToArray()
                    captureAll = setupDialog.RadioCaptureAll.Checked
                    doubleOut = setupDialog.CheckBoxDoubleOut.Checked
@@ -57,6 +60,8 @@ Public Class MainTests
         Assert.True(captureAll)
         Assert.True(doubleOut)
         Assert.True(Settings.PlayerNames.Contains("Bert"))
+        ' An undisposed setup dialog is finalized at exit, which Mono does with an exception.
+        Assert.All(setups, Sub(dialog) Assert.True(dialog.IsDisposed))
     End Sub
 
     <Fact>
