@@ -60,8 +60,10 @@ Public Class Form1
             Next
 
             'find the appropriate textbox for the actual player and set its backcolor
-            DirectCast(Me.Controls("TB_Stand_" & player.Name), TextBox).ForeColor = colorList.getFontColor(Color.Red)
-            DirectCast(Me.Controls("TB_Stand_" & player.Name), TextBox).BackColor = player.BackColor
+            If Me.Controls.ContainsKey("TB_Stand_" & player.Name) Then
+                DirectCast(Me.Controls("TB_Stand_" & player.Name), TextBox).ForeColor = colorList.getFontColor(Color.Red)
+                DirectCast(Me.Controls("TB_Stand_" & player.Name), TextBox).BackColor = player.BackColor
+            End If
         Next
 
         'set the rest of the controls 

@@ -20,6 +20,14 @@ Public Class ColorTests
         Finally
             CloseForm(form)
         End Try
+        ' Seven players have no stand boxes.
+        form = StartGame({"A", "B", "C", "D", "E", "F", "G"}, "A")
+        Try
+            form.ToolStripMenuItemColors.DropDownItems("Nacht").PerformClick()
+            Assert.Equal(SteelBlue, form.GroupBoxSchnitt.Controls("TB_Schnitt_Value_E").BackColor)
+        Finally
+            CloseForm(form)
+        End Try
     End Sub
 
 End Class
