@@ -80,6 +80,8 @@ Public Class Form_Dlg_EditColorSchema
 
     Private Sub ComboSchemaTextColor_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles ComboSchemaTextColor.DrawItem
         ' Items were added in webColors order, so item e.Index is webColors(e.Index).
+        ' Index is -1 when nothing is selected, e.g. for a schema font colour that is not offered.
+        If e.Index < 0 Then Exit Sub
         Dim bg As SolidBrush = New SolidBrush(Color.FromKnownColor(webColors(e.Index)))
         Dim rgb As Integer
         Dim sf As System.Drawing.StringFormat
@@ -121,6 +123,8 @@ Public Class Form_Dlg_EditColorSchema
     End Sub
 
     Private Sub ComboSchemaTextColor_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboSchemaTextColor.SelectedIndexChanged
+        ' -1 comes with a schema whose font colour is not offered; that colour is kept.
+        If ComboSchemaTextColor.SelectedIndex < 0 Then Exit Sub
         Dim colName As String = ComboSchemaTextColor.SelectedItem.ToString
         Dim i As Integer
         For i = 0 To webColors.Length - 1

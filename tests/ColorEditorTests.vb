@@ -21,6 +21,15 @@ Public Class ColorEditorTests
             Assert.Equal("White", editor.ComboSchemaTextColor.SelectedItem.ToString)
             editor.ComboSchemaTextColor.SelectedItem = KnownColor.Yellow
             Assert.Equal(Color.Yellow, colorList.getCurrentColorSchema.FontColor)
+
+            ' A font colour the list does not offer selects nothing and is kept; the box draws without it.
+            colorList.ColorSchemas(0).FontColor = Color.Silver
+            editor.ComboSchema.SelectedItem = "Klassisch"
+            Assert.Equal(-1, editor.ComboSchemaTextColor.SelectedIndex)
+            Assert.Equal(Color.Silver, colorList.getCurrentColorSchema.FontColor)
+            Using g As Graphics = editor.ComboSchemaTextColor.CreateGraphics
+                Raise(editor.ComboSchemaTextColor, "OnDrawItem", New DrawItemEventArgs(g, editor.Font, Rectangle.Empty, -1, DrawItemState.None))
+            End Using
         Finally
             editor.Close()
         End Try
