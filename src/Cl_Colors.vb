@@ -190,7 +190,8 @@ Public Class Cl_Colors
 
         ' Returns the colour at nextColorIndex - 1 without advancing. Index 0 maps to the first
         ' colour, and that includes the state right after the last colour was handed out.
-        Return ColorSchemas(currentSchemaIndex).ColorCollection(IIf(nextColorIndex = 0, nextColorIndex, nextColorIndex - 1)).BackColor
+        ' An index left from a schema with more colours goes round this one.
+        Return ColorSchemas(currentSchemaIndex).ColorCollection(IIf(nextColorIndex = 0, nextColorIndex, nextColorIndex - 1) Mod ColorSchemas(currentSchemaIndex).ColorCollection.Count).BackColor
     End Function
     Public Function getFontColor(ByRef oldColor As Color) As Color
         If currentSchemaIndex < 0 Then

@@ -71,6 +71,15 @@ Public Class ColorListTests
         Next
         colorList.resetColorIndex()
         Assert.Equal(schema.ColorCollection(0).BackColor, colorList.nextBackColor(Color.Empty))
+        ' Switched without a reset to a schema with fewer colours, the current colour goes round it.
+        colorList.nextBackColor(Color.Empty)
+        colorList.nextBackColor(Color.Empty)
+        Assert.Equal(schema.ColorCollection(2).BackColor, colorList.getBackColor(Color.Empty))
+        colorList.selectColorSchema("Nacht")
+        Dim nacht As Cl_Colors.Cl_DartColorSchema = colorList.getCurrentColorSchema
+        nacht.ColorCollection.RemoveAt(3)
+        nacht.ColorCollection.RemoveAt(2)
+        Assert.Equal(nacht.ColorCollection(0).BackColor, colorList.getBackColor(Color.Empty))
     End Sub
 
     <Fact>
