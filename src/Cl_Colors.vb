@@ -256,6 +256,8 @@ Public Class Cl_Colors
 
             ' File.CreateText overwrites an existing file.
             sw = File.CreateText(fileName)
+            ' Using closes the file also when a write fails.
+            Using sw
             sw.WriteLine(ColorInfoIndex.SchemaName.ToString + "," + ColorInfoIndex.ColorName.ToString + "," + ColorInfoIndex.FontColorName.ToString + "," + _
             ColorInfoIndex.R.ToString + "," + ColorInfoIndex.G.ToString + "," + _
             ColorInfoIndex.B.ToString)
@@ -275,6 +277,7 @@ Public Class Cl_Colors
             Next
             sw.Flush()
             sw.Close()
+            End Using
         Catch ex As Exception
             MessageBox.Show("Fehler beim Schreiben der Farbschemata in eine Datei." + vbNewLine + vbNewLine + "Dateiname: " + fileName + vbNewLine + vbNewLine + ex.Message, "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

@@ -536,6 +536,7 @@ Public Class Form1
             tb_schnitt_value.Text = player(isPerDart).ToString("F1", CultureInfo.InvariantCulture)
         End If
         tb_schnitt_value.Refresh()
+        grphcs.Dispose()
     End Sub
 
     'used by displayAverage()
@@ -946,7 +947,9 @@ Public Class Form1
         TB_Dart3.Text = ""
         TB_Dart3.BackColor = theGame.getCurrentPLayer.BackColor
 
-        GroupBoxDarts.Text = abbreviateText(GroupBoxDarts.Width, Me.CreateGraphics, theGame.getCurrentPLayer.Name, GroupBoxDarts.Font, GroupBoxDarts.Width \ 3) & " " & (DGV1.RowCount - 1).ToString
+        Using g As Graphics = Me.CreateGraphics
+            GroupBoxDarts.Text = abbreviateText(GroupBoxDarts.Width, g, theGame.getCurrentPLayer.Name, GroupBoxDarts.Font, GroupBoxDarts.Width \ 3) & " " & (DGV1.RowCount - 1).ToString
+        End Using
 
         'Adjust stand value if there is a control allocated
         If Me.Controls.ContainsKey("TB_Stand_" & theGame.getCurrentPLayer.Name) Then
@@ -1057,8 +1060,10 @@ Public Class Form1
         mydlg.LabelWinner.Text = "Gewinner:  " + winnerName
 
         If mydlg.ShowDialog() = DialogResult.Cancel Then
+            mydlg.Dispose()
             Return True
         Else
+            mydlg.Dispose()
             initApp()
             ' findloser must run before setInitValues, because setInitValues ends by resetting
             ' every PointsAfterDarts to the start value and the leftover points would be lost.

@@ -44,9 +44,9 @@ Public Class Form_Dlg_EditColorSchema
         ' ComboSchema_SelectedIndexChanged, which selects a text colour by name.
         fillComboBoxTextColor()
         fillComboSchema()
-        ' FindString matches a prefix, ignoring case, so the first item that begins with the name
-        ' wins. It returns -1 when nothing matches.
-        ComboSchema.SelectedIndex = ComboSchema.FindString(currentColorSchema.SchemaName)
+        ' FindStringExact matches the whole name, ignoring case, so a schema whose name begins
+        ' with it is not taken instead. It returns -1 when nothing matches.
+        ComboSchema.SelectedIndex = ComboSchema.FindStringExact(currentColorSchema.SchemaName)
         ' Color.Name equals the item text only for colours made from a KnownColor. A colour made
         ' from ARGB values has a hex name and finds nothing.
         ComboSchemaTextColor.SelectedIndex = ComboSchemaTextColor.FindString(currentColorSchema.FontColor.Name)
@@ -93,6 +93,7 @@ Public Class Form_Dlg_EditColorSchema
 
         'textBrush wirdanhand der werte festgelegt
         rgb = CInt(bg.Color.R) + bg.Color.G + bg.Color.B
+        textBrush.Dispose()
 
         ' Sum of R, G and B out of 765. White (765) gets black text, Navy (0+0+128 = 128) gets
         ' GhostWhite.
@@ -113,6 +114,9 @@ Public Class Form_Dlg_EditColorSchema
         e.Bounds.Width, _
         e.Bounds.Height), _
         sf)
+        bg.Dispose()
+        myPen.Dispose()
+        sf.Dispose()
     End Sub
 
     Private Sub fillComboSchema()
@@ -218,6 +222,7 @@ Public Class Form_Dlg_EditColorSchema
             localColorList.ColorsChanged = True
             fillListBoxSchemaColors()
         End If
+        dlg.Dispose()
         dlg = Nothing
     End Sub
 
@@ -297,7 +302,7 @@ Public Class Form_Dlg_EditColorSchema
         e.Graphics.FillRectangle(bg, e.Bounds.X + 2, e.Bounds.Y + 2, e.Bounds.Width - 4, e.Bounds.Height - 4)
 
         'textBrush wirdanhand der werte festgelegt
-        bText = New SolidBrush(Color.FromKnownColor(currentColorSchema.FontColor.ToKnownColor))
+        bText = New SolidBrush(currentColorSchema.FontColor)
         sf = New System.Drawing.StringFormat()
         sf.LineAlignment = System.Drawing.StringAlignment.Center
 
@@ -400,7 +405,7 @@ Public Class Form_Dlg_EditColorSchema
 
                 ComboSchema.Items.Clear()
                 fillComboSchema()
-                ComboSchema.SelectedIndex = ComboSchema.FindString(newColSchema.SchemaName)
+                ComboSchema.SelectedIndex = ComboSchema.FindStringExact(newColSchema.SchemaName)
 
                 currentColorSchema = localColorList.getCurrentColorSchema
 
