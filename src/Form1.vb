@@ -44,7 +44,7 @@ Public Class Form1
             For Each col As DataGridViewColumn In DGV1.Columns
                 ' Matches every column named after the player: its D1, D2, D3, Wurf and Punkte
                 ' columns.
-                If col.Name.EndsWith(player.Name) Then
+                If col.Name.Split(New Char() {" "c}, 2)(1) = player.Name Then
                     col.DefaultCellStyle.BackColor = player.BackColor
                     col.DefaultCellStyle.ForeColor = colorList.getFontColor(Color.Red)
                     col.HeaderCell.Style.BackColor = player.BackColor
@@ -53,7 +53,7 @@ Public Class Form1
             Next
             'loop over items (controls) of groupboxSchnitt and check if the control is a textbox and has to be adjusted
             For Each tbAverage As Control In GroupBoxSchnitt.Controls
-                If TypeOf tbAverage Is TextBox AndAlso tbAverage.Name.EndsWith(player.Name) Then
+                If TypeOf tbAverage Is TextBox AndAlso (tbAverage.Name = "TB_Schnitt_" & player.Name OrElse tbAverage.Name = "TB_Schnitt_Value_" & player.Name) Then
                     DirectCast(tbAverage, TextBox).BackColor = player.BackColor
                     DirectCast(tbAverage, TextBox).ForeColor = colorList.getFontColor(Color.Red)
                 End If
@@ -445,9 +445,9 @@ Public Class Form1
         '###########################################################
         For Each tbSchnittValue As TextBox In GroupBoxSchnitt.Controls
             If tbSchnittValue.Name.Contains("Value") Then
-                ' "TB_Schnitt_Value_" plus the name splits so that tokens(3) is the player name;
-                ' this holds only for names without an underscore.
-                Dim tokens() As String = tbSchnittValue.Name.Split(CChar("_"))
+                ' "TB_Schnitt_Value_" plus the name splits into four parts at most, so tokens(3) is
+                ' the whole player name, underscores included.
+                Dim tokens() As String = tbSchnittValue.Name.Split(New Char() {CChar("_")}, 4)
                 Dim tb_schnitt As TextBox = DirectCast((GroupBoxSchnitt.Controls("TB_Schnitt_" & tokens(3))), TextBox)
                 tbSchnittValue.Top = CInt(tb_schnitt.Top + 2)
                 tbSchnittValue.Left = CInt(tb_schnitt.Left + tb_schnitt.Width - tbSchnittValue.Width - 2)
@@ -474,9 +474,9 @@ Public Class Form1
                 'handle stand indication
                 For Each control As Control In Me.Controls
                     If control.Name.StartsWith("TB_Stand") Then
-                        ' "TB_Stand_" plus the name splits so that tokens(2) is the player name,
-                        ' again only for names without an underscore.
-                        Dim tokens() As String = control.Name.Split(CChar("_"))
+                        ' "TB_Stand_" plus the name splits into three parts at most, so tokens(2)
+                        ' is the whole player name.
+                        Dim tokens() As String = control.Name.Split(New Char() {CChar("_")}, 3)
 
                         tbStand = DirectCast(control, TextBox)
 
@@ -977,7 +977,8 @@ Public Class Form1
             Dim iWurf As Integer = 0
             'reset all to zero
             For iGameCount As Integer = iWurf To DGV1.Columns.Count - 1
-                If DGV1.Rows(DGV1.RowCount - 1).Cells(iGameCount).OwningColumn.Name.EndsWith(theGame.getCurrentPLayer.Name) Then
+                ' The name follows the first space of the column name, so "Tom" leaves "Big Tom" alone.
+                If DGV1.Rows(DGV1.RowCount - 1).Cells(iGameCount).OwningColumn.Name.Split(New Char() {" "c}, 2)(1) = theGame.getCurrentPLayer.Name Then
                     DGV1.Rows(DGV1.RowCount - 1).Cells(iGameCount).Value = 0
                 End If
                 'restore the points before the turn

@@ -20,11 +20,12 @@ Public Class ColorTests
         Finally
             CloseForm(form)
         End Try
-        ' Seven players have no stand boxes.
-        form = StartGame({"A", "B", "C", "D", "E", "F", "G"}, "A")
+        ' Seven players have no stand boxes; F's colour stays off Big F's grid and boxes.
+        form = StartGame({"Big F", "B", "C", "D", "E", "F", "G"}, "Big F")
         Try
             form.ToolStripMenuItemColors.DropDownItems("Nacht").PerformClick()
-            Assert.Equal(SteelBlue, form.GroupBoxSchnitt.Controls("TB_Schnitt_Value_E").BackColor)
+            Assert.Equal(SteelBlue, form.DGV1.Columns("Wurf Big F").DefaultCellStyle.BackColor)
+            Assert.Equal(SteelBlue, form.GroupBoxSchnitt.Controls("TB_Schnitt_Value_Big F").BackColor)
         Finally
             CloseForm(form)
         End Try

@@ -54,7 +54,7 @@ Public Class GameTests
 
     <Fact>
     Public Sub BustBelowZeroZeroesTheTurnAndPassesOn()
-        Dim form As Form1 = StartGame({"Anna", "Bert"}, "Anna", startValue:=40)
+        Dim form As Form1 = StartGame({"Anna", "Big Anna"}, "Anna", startValue:=40)
         Try
             Press(form.TB_Dart1, "20")
             Press(form.TB_Dart2, "25")
@@ -63,7 +63,9 @@ Public Class GameTests
             Next
             Assert.Equal(40, Cell(0, "Punkte Anna"))
             Assert.Equal("40", form.Controls("TB_Stand_Anna").Text)
-            Assert.Equal("Bert", theGame.getCurrentPLayer.Name)
+            ' Big Anna's cells are not Anna's.
+            Assert.True(IsDBNull(Cell(0, "Wurf Big Anna")))
+            Assert.Equal("Big Anna", theGame.getCurrentPLayer.Name)
             ' Anna's 40 left, not the busted -5, make her begin the next game.
             Answer(Sub(dialog) DirectCast(dialog, Form_DlgEndGame).CMD_NewGame.PerformClick(), Reply(DialogResult.OK))
             Press(form.TB_Dart1, "40")

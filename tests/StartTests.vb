@@ -2,9 +2,9 @@ Public Class StartTests
 
     <Fact>
     Public Sub TwoPlayerGameShowsGridAndStandBoxes()
-        Dim form As Form1 = StartGame({"Anna", "Bert"}, "Anna")
+        Dim form As Form1 = StartGame({"Anna", "Max_1"}, "Anna")
         Try
-            For Each name As String In {"Anna", "Bert"}
+            For Each name As String In {"Anna", "Max_1"}
                 Assert.True(form.DGV1.Columns("Wurf " & name).Visible)
                 Assert.True(form.DGV1.Columns("Punkte " & name).Visible)
                 Assert.Equal("501", form.Controls("TB_Stand_" & name).Text)
