@@ -54,15 +54,15 @@ Public Class Form1
             'loop over items (controls) of groupboxSchnitt and check if the control is a textbox and has to be adjusted
             For Each tbAverage As Control In GroupBoxSchnitt.Controls
                 If TypeOf tbAverage Is TextBox AndAlso (tbAverage.Name = "TB_Schnitt_" & player.Name OrElse tbAverage.Name = "TB_Schnitt_Value_" & player.Name) Then
-                    DirectCast(tbAverage, TextBox).BackColor = player.BackColor
-                    DirectCast(tbAverage, TextBox).ForeColor = colorList.getFontColor(Color.Red)
+                    tbAverage.BackColor = player.BackColor
+                    tbAverage.ForeColor = colorList.getFontColor(Color.Red)
                 End If
             Next
 
             'find the appropriate textbox for the actual player and set its backcolor
             If Me.Controls.ContainsKey("TB_Stand_" & player.Name) Then
-                DirectCast(Me.Controls("TB_Stand_" & player.Name), TextBox).ForeColor = colorList.getFontColor(Color.Red)
-                DirectCast(Me.Controls("TB_Stand_" & player.Name), TextBox).BackColor = player.BackColor
+                Me.Controls("TB_Stand_" & player.Name).ForeColor = colorList.getFontColor(Color.Red)
+                Me.Controls("TB_Stand_" & player.Name).BackColor = player.BackColor
             End If
         Next
 
@@ -236,7 +236,7 @@ Public Class Form1
                 Else
                     ' Stand boxes from the previous game are reused and only reset.
                     highLightTB_Stand(DirectCast(Controls("TB_Stand_" & player.Name), TextBox), True)
-                    DirectCast(Me.Controls("TB_Stand_" & player.Name), TextBox).Text = theGame.startWert.ToString
+                    Me.Controls("TB_Stand_" & player.Name).Text = theGame.startWert.ToString
                 End If
             Next
         End If
@@ -375,12 +375,12 @@ Public Class Form1
         'part dart input
         '###########################################################
         'set textboxes in GroupBoxDarts
-        TB_Dart1.Top = CInt(GroupBoxDarts.ClientRectangle.Top + myFont.Height)
+        TB_Dart1.Top = GroupBoxDarts.ClientRectangle.Top + myFont.Height
         ' The three dart boxes share the box's client height, less half a font height, in equal
         ' steps.
         Dim tbHeigth As Integer = CInt((GroupBoxDarts.ClientRectangle.Height - (myFont.Height / 2)) / 3)
-        TB_Dart2.Top = CInt(TB_Dart1.Top + tbHeigth)
-        TB_Dart3.Top = CInt(TB_Dart2.Top + tbHeigth)
+        TB_Dart2.Top = TB_Dart1.Top + tbHeigth
+        TB_Dart3.Top = TB_Dart2.Top + tbHeigth
 
         TB_Dart1.Left = CInt(GroupBoxDarts.ClientRectangle.Left + GroupBoxDarts.ClientRectangle.Width / 50)
         TB_Dart2.Left = CInt(GroupBoxDarts.ClientRectangle.Left + GroupBoxDarts.ClientRectangle.Width / 50)
@@ -401,10 +401,10 @@ Public Class Form1
         'set some attributes of groupboxFinish and textboxfinish
         GroupBoxFinish.Font = myFont
         GroupBoxFinish.Top = GroupBoxDarts.Top + GroupBoxDarts.Height + 10
-        GroupBoxFinish.Width = CInt(DGV1.Left - 20)
+        GroupBoxFinish.Width = DGV1.Left - 20
         GroupBoxFinish.Height = CInt(Me.ClientRectangle.Height * 0.15 + myFont.Height)
 
-        TextBoxFinish.Top = CInt(GroupBoxFinish.ClientRectangle.Top + myFont.Height)
+        TextBoxFinish.Top = GroupBoxFinish.ClientRectangle.Top + myFont.Height
         TextBoxFinish.Width = CInt(GroupBoxFinish.ClientRectangle.Width - (GroupBoxFinish.ClientRectangle.Width / 25))
         TextBoxFinish.Left = CInt(GroupBoxFinish.ClientRectangle.Left + GroupBoxFinish.ClientRectangle.Width / 50)
         TextBoxFinish.Height = CInt(GroupBoxFinish.ClientRectangle.Height - (myFont.Height * 1.5))
@@ -429,7 +429,7 @@ Public Class Form1
             ' TextBox.
             For Each tbScore As TextBox In GroupBoxSchnitt.Controls
                 If Not tbScore.Name.Contains("Value") Then
-                    tbScore.Size = New Size(CInt(GroupBoxSchnitt.ClientRectangle.Width - 20), 20)
+                    tbScore.Size = New Size(GroupBoxSchnitt.ClientRectangle.Width - 20, 20)
                     tbScore.Top = GroupBoxSchnitt.ClientRectangle.Top + myFont.Height + k
                     tbScore.Left = GroupBoxSchnitt.ClientRectangle.Left + 10
                     tbScore.Visible = True
@@ -447,10 +447,10 @@ Public Class Form1
             If tbSchnittValue.Name.Contains("Value") Then
                 ' "TB_Schnitt_Value_" plus the name splits into four parts at most, so tokens(3) is
                 ' the whole player name, underscores included.
-                Dim tokens() As String = tbSchnittValue.Name.Split(New Char() {CChar("_")}, 4)
-                Dim tb_schnitt As TextBox = DirectCast((GroupBoxSchnitt.Controls("TB_Schnitt_" & tokens(3))), TextBox)
-                tbSchnittValue.Top = CInt(tb_schnitt.Top + 2)
-                tbSchnittValue.Left = CInt(tb_schnitt.Left + tb_schnitt.Width - tbSchnittValue.Width - 2)
+                Dim tokens() As String = tbSchnittValue.Name.Split(New Char() {"_"c}, 4)
+                Dim tb_schnitt As TextBox = DirectCast(GroupBoxSchnitt.Controls("TB_Schnitt_" & tokens(3)), TextBox)
+                tbSchnittValue.Top = tb_schnitt.Top + 2
+                tbSchnittValue.Left = tb_schnitt.Left + tb_schnitt.Width - tbSchnittValue.Width - 2
                 ' The value box overlaps the right end of its name box, so it is brought to the
                 ' front.
                 tbSchnittValue.BringToFront()
@@ -476,7 +476,7 @@ Public Class Form1
                     If control.Name.StartsWith("TB_Stand") Then
                         ' "TB_Stand_" plus the name splits into three parts at most, so tokens(2)
                         ' is the whole player name.
-                        Dim tokens() As String = control.Name.Split(New Char() {CChar("_")}, 3)
+                        Dim tokens() As String = control.Name.Split(New Char() {"_"c}, 3)
 
                         tbStand = DirectCast(control, TextBox)
 
@@ -487,7 +487,7 @@ Public Class Form1
                         ' Each stand box gets its player's slice of the grid width. Example: grid
                         ' at 191, width 750, 3 players, player number 1: Left 441.
                         tbStand.Left = CInt(DGV1.Left + (theGame(tokens(2)).PlayerNumber * DGV1.Width) / theGame.PlayerCount)
-                        tbStand.Top = CInt(Me.Height - tbStand.Height - MenuStrip1.Height - 24)
+                        tbStand.Top = Me.Height - tbStand.Height - MenuStrip1.Height - 24
                     End If
                 Next
             End If
@@ -529,10 +529,10 @@ Public Class Form1
         If theGame.getCurrentPLayer.NumOfScores > 0 Then
 
             ' all kind of assessments on name length are made in abbreviateText()
-            GroupBoxSchnitt.Controls("TB_Schnitt_" & player.Name).Text = abbreviateText(CType(GroupBoxSchnitt.Controls("TB_Schnitt_" & player.Name), TextBox).Width, grphcs, player.Name, tb_schnitt_value.Font, tb_schnitt_value.Width)
+            tb_schnitt.Text = abbreviateText(tb_schnitt.Width, grphcs, player.Name, tb_schnitt_value.Font, tb_schnitt_value.Width)
             tb_schnitt_value.Text = player(isPerDart).ToString("F1", CultureInfo.InvariantCulture)
         Else
-            GroupBoxSchnitt.Controls("TB_Schnitt_" & player.Name).Text = abbreviateText(CType(GroupBoxSchnitt.Controls("TB_Schnitt_" & player.Name), TextBox).Width, grphcs, player.Name, tb_schnitt_value.Font, tb_schnitt_value.Width)
+            tb_schnitt.Text = abbreviateText(tb_schnitt.Width, grphcs, player.Name, tb_schnitt_value.Font, tb_schnitt_value.Width)
             tb_schnitt_value.Text = player(isPerDart).ToString("F1", CultureInfo.InvariantCulture)
         End If
         tb_schnitt_value.Refresh()
@@ -602,18 +602,18 @@ Public Class Form1
                     ' With single-dart entry the first dart is kept in D1, because the second and
                     ' third handlers add D1 (and D2) to their own dart to get Wurf and Punkte.
                     ' With total entry the D columns stay empty and hidden.
-                    DGV1.Rows(DGV1.RowCount - 1).Cells("D1 " & theGame.getCurrentPLayer.Name).Value = CInt(iNumb)
+                    DGV1.Rows(DGV1.RowCount - 1).Cells("D1 " & theGame.getCurrentPLayer.Name).Value = iNumb
                 End If
 
                 'make database change 
-                DGV1.Rows(DGV1.RowCount - 1).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value = CInt(lP - iNumb)
+                DGV1.Rows(DGV1.RowCount - 1).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value = lP - iNumb
                 'remember last status for bust situation
-                theGame.getCurrentPLayer.PointsAfterDarts = CInt(lP - iNumb)
-                DGV1.Rows(DGV1.RowCount - 1).Cells("Wurf " & theGame.getCurrentPLayer.Name).Value = CInt(iNumb)
+                theGame.getCurrentPLayer.PointsAfterDarts = lP - iNumb
+                DGV1.Rows(DGV1.RowCount - 1).Cells("Wurf " & theGame.getCurrentPLayer.Name).Value = iNumb
 
                 'Adjust stand value if there is a control allocated
                 If Me.Controls.ContainsKey("TB_Stand_" & theGame.getCurrentPLayer.Name) Then
-                    DirectCast(Me.Controls("TB_Stand_" & theGame.getCurrentPLayer.Name), TextBox).Text = theGame.getCurrentPLayer.PointsAfterDarts.ToString
+                    Me.Controls("TB_Stand_" & theGame.getCurrentPLayer.Name).Text = theGame.getCurrentPLayer.PointsAfterDarts.ToString
                 End If
 
                 'set number of scores for average calculus
@@ -722,20 +722,20 @@ Public Class Form1
                 Dim lp As Integer = getLastPointsOfCurrentPlayer()
 
                 'make database change
-                DGV1.Rows(DGV1.RowCount - 1).Cells("D2 " & theGame.getCurrentPLayer.Name).Value = CInt(iNumb)
+                DGV1.Rows(DGV1.RowCount - 1).Cells("D2 " & theGame.getCurrentPLayer.Name).Value = iNumb
                 ' Example: 100 left before the turn, D1 holds 20, this dart is 19: Punkte becomes
                 ' 61 and Wurf 39.
-                DGV1.Rows(DGV1.RowCount - 1).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value = CInt(lp - iNumb - CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("D1 " & theGame.getCurrentPLayer.Name).Value))
+                DGV1.Rows(DGV1.RowCount - 1).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value = lp - iNumb - CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("D1 " & theGame.getCurrentPLayer.Name).Value)
                 ' PointsAfterDarts follows the remainder after every dart; findloser reads it when
                 ' a game ends.
                 theGame.getCurrentPLayer.PointsAfterDarts = CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value)
-                DGV1.Rows(DGV1.RowCount - 1).Cells("Wurf " & theGame.getCurrentPLayer.Name).Value = CInt(iNumb + CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("D1 " & theGame.getCurrentPLayer.Name).Value))
+                DGV1.Rows(DGV1.RowCount - 1).Cells("Wurf " & theGame.getCurrentPLayer.Name).Value = iNumb + CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("D1 " & theGame.getCurrentPLayer.Name).Value)
 
 
 
                 'Adjust stand value if there is a control allocated
                 If Me.Controls.ContainsKey("TB_Stand_" & theGame.getCurrentPLayer.Name) Then
-                    DirectCast(Me.Controls("TB_Stand_" & theGame.getCurrentPLayer.Name), TextBox).Text = theGame.getCurrentPLayer.PointsAfterDarts.ToString
+                    Me.Controls("TB_Stand_" & theGame.getCurrentPLayer.Name).Text = theGame.getCurrentPLayer.PointsAfterDarts.ToString
                 End If
 
                 'set sumOfScores for average calculus
@@ -819,16 +819,16 @@ Public Class Form1
                 'make database change
                 lp = getLastPointsOfCurrentPlayer()
 
-                DGV1.Rows(DGV1.RowCount - 1).Cells("D3 " & theGame.getCurrentPLayer.Name).Value = CInt(iNumb)
+                DGV1.Rows(DGV1.RowCount - 1).Cells("D3 " & theGame.getCurrentPLayer.Name).Value = iNumb
                 ' Example: 100 left, D1 holds 20, D2 holds 19, this dart is 5: Punkte becomes 56
                 ' and Wurf 44.
-                DGV1.Rows(DGV1.RowCount - 1).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value = CInt(lp - iNumb - CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("D1 " & theGame.getCurrentPLayer.Name).Value) - CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("D2 " & theGame.getCurrentPLayer.Name).Value))
+                DGV1.Rows(DGV1.RowCount - 1).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value = lp - iNumb - CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("D1 " & theGame.getCurrentPLayer.Name).Value) - CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("D2 " & theGame.getCurrentPLayer.Name).Value)
                 theGame.getCurrentPLayer.PointsAfterDarts = CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value)
-                DGV1.Rows(DGV1.RowCount - 1).Cells("Wurf " & theGame.getCurrentPLayer.Name).Value = CInt(iNumb + CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("D1 " & theGame.getCurrentPLayer.Name).Value) + CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("D2 " & theGame.getCurrentPLayer.Name).Value))
+                DGV1.Rows(DGV1.RowCount - 1).Cells("Wurf " & theGame.getCurrentPLayer.Name).Value = iNumb + CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("D1 " & theGame.getCurrentPLayer.Name).Value) + CInt(DGV1.Rows(DGV1.RowCount - 1).Cells("D2 " & theGame.getCurrentPLayer.Name).Value)
 
                 'Adjust stand value if there is a control allocated
                 If Me.Controls.ContainsKey("TB_Stand_" & theGame.getCurrentPLayer.Name) Then
-                    DirectCast(Me.Controls("TB_Stand_" & theGame.getCurrentPLayer.Name), TextBox).Text = theGame.getCurrentPLayer.PointsAfterDarts.ToString
+                    Me.Controls("TB_Stand_" & theGame.getCurrentPLayer.Name).Text = theGame.getCurrentPLayer.PointsAfterDarts.ToString
 
                     ' Passing True returns the stand to the normal font colour, since this
                     ' player's turn ends with the third dart.
@@ -989,7 +989,7 @@ Public Class Form1
             ' findloser reads the remainder from here, so it goes back too.
             theGame.getCurrentPLayer.PointsAfterDarts = lastPoints
             If Me.Controls.ContainsKey("TB_Stand_" & theGame.getCurrentPLayer.Name) Then
-                DirectCast(Me.Controls("TB_Stand_" & theGame.getCurrentPLayer.Name), TextBox).Text = lastPoints.ToString
+                Me.Controls("TB_Stand_" & theGame.getCurrentPLayer.Name).Text = lastPoints.ToString
             End If
             Return True
         Else

@@ -277,11 +277,11 @@ Public Class Form_Dlg_EditColorSchema
         ' Static keeps its value between presses, so a drag starts only on every second press with
         ' a selection. DoDragDrop does not return until the drop ends.
         Static iDrag As Boolean
-        If CStr(ListBoxSchemaColors.SelectedItem) IsNot Nothing Then
+        If ListBoxSchemaColors.SelectedItem IsNot Nothing Then
             'Starte drag drop
             If iDrag = False Then
                 iDrag = True
-                ListBoxSchemaColors.DoDragDrop(CStr(ListBoxSchemaColors.SelectedItem), DragDropEffects.Move)
+                ListBoxSchemaColors.DoDragDrop(ListBoxSchemaColors.SelectedItem, DragDropEffects.Move)
             Else
                 iDrag = False
             End If
@@ -297,7 +297,7 @@ Public Class Form_Dlg_EditColorSchema
         e.DrawBackground()
         ' Item e.Index must be ColorCollection(e.Index). Every change to the collection is
         ' followed by fillListBoxSchemaColors to keep both in the same order.
-        Dim bg As SolidBrush = New SolidBrush(Color.FromArgb(currentColorSchema.ColorCollection(e.Index).BackColor.ToArgb))
+        Dim bg As SolidBrush = New SolidBrush(currentColorSchema.ColorCollection(e.Index).BackColor)
 
         e.Graphics.FillRectangle(bg, e.Bounds.X + 2, e.Bounds.Y + 2, e.Bounds.Width - 4, e.Bounds.Height - 4)
 
