@@ -45,9 +45,8 @@ Public Class Cl_Colors
         Public Function deleteColor(ByVal colorName As String) As Cl_DartColor
             For Each lcldartcolor In ColorCollection
                 If lcldartcolor.ColorName = colorName Then
-                    Dim deleted As Cl_DartColor = lcldartcolor
                     ColorCollection.Remove(lcldartcolor)
-                    Return deleted
+                    Return lcldartcolor
                 End If
             Next
             Return Nothing
@@ -231,8 +230,7 @@ Public Class Cl_Colors
     Public Function getCurrentColorSchema() As Cl_DartColorSchema
         ' Returns the live schema, so edits made through it change this instance. The call throws
         ' when no schema is selected (-1) or the list is empty.
-        Dim schema As Cl_DartColorSchema = ColorSchemas(currentSchemaIndex)
-        Return schema
+        Return ColorSchemas(currentSchemaIndex)
     End Function
     ''' <summary>
     ''' The comparison is exact and case-sensitive. readColorList relies on it to create each schema
@@ -252,12 +250,9 @@ Public Class Cl_Colors
     ''' </summary>
     Public Sub writeColorList(ByRef fileName As String)
         Try
-            Dim sw As StreamWriter
-
             ' File.CreateText overwrites an existing file.
-            sw = File.CreateText(fileName)
             ' Using closes the file also when a write fails.
-            Using sw
+            Using sw As StreamWriter = File.CreateText(fileName)
             sw.WriteLine(ColorInfoIndex.SchemaName.ToString + "," + ColorInfoIndex.ColorName.ToString + "," + ColorInfoIndex.FontColorName.ToString + "," + _
             ColorInfoIndex.R.ToString + "," + ColorInfoIndex.G.ToString + "," + _
             ColorInfoIndex.B.ToString)
@@ -464,14 +459,12 @@ Public Class Cl_Colors
 
         For Each schema In ColorSchemas
             Dim lclschema = New Cl_DartColorSchema(schema.SchemaName, schema.FontColor)
-            Dim lclcolors As Collection(Of Cl_DartColor) = New Collection(Of Cl_DartColor)
             For Each srcColor In schema.ColorCollection
                 Dim lclcolor As Cl_DartColor = New Cl_DartColor(srcColor.BackColor)
                 lclcolor.ColorName = srcColor.ColorName
                 lclcolor.ColorSchemaName = srcColor.ColorSchemaName
-                lclcolors.Add(lclcolor)
+                lclschema.ColorCollection.Add(lclcolor)
             Next
-            lclschema.ColorCollection = lclcolors
             colors.ColorSchemas.Add(lclschema)
         Next
         Return colors

@@ -95,8 +95,7 @@ Public Class Cl_FinishList
         toDisplay = ""
         Dim dataRows As DataRow() = FinishList.Select("Rest = " & rest.ToString)
         If dataRows.Length <= 0 Then
-            findFinish = False
-            Return findFinish
+            Return False
         End If
         For Each row As DataRow In dataRows
             ' Each matching row becomes one output line, with a space after each dart. For

@@ -974,9 +974,8 @@ Public Class Form1
             ' set back to lastPoints on each pass, so the zeroing of the Punkte column itself
             ' never remains. Example: 40 left, darts of 20 and 25 give -5; afterwards the player's
             ' D and Wurf cells hold 0 and Punkte holds 40.
-            Dim iWurf As Integer = 0
             'reset all to zero
-            For iGameCount As Integer = iWurf To DGV1.Columns.Count - 1
+            For iGameCount As Integer = 0 To DGV1.Columns.Count - 1
                 ' The name follows the first space of the column name, so "Tom" leaves "Big Tom" alone.
                 If DGV1.Rows(DGV1.RowCount - 1).Cells(iGameCount).OwningColumn.Name.Split(New Char() {" "c}, 2)(1) = theGame.getCurrentPLayer.Name Then
                     DGV1.Rows(DGV1.RowCount - 1).Cells(iGameCount).Value = 0
@@ -1002,7 +1001,6 @@ Public Class Form1
         ' With single-dart entry every cell of the row must be filled. With total entry the hidden
         ' D1, D2 and D3 columns, recognised by their leading "D", are left out because they are
         ' never written.
-        Dim isFilled As Boolean = True
         If theGame.CaptureMode = Cl_Game.enuCaptureMode.PerSingleDartValue Then
             'loop through all columns
             For i As Integer = 0 To row.Cells.Count - 1
@@ -1021,7 +1019,7 @@ Public Class Form1
             Next
         End If
 
-        Return isFilled
+        Return True
     End Function
     'shows the best checkout by finding it in the finish list
     Private Sub showfinish(ByVal useLastPointsFromTable As Boolean)

@@ -58,9 +58,7 @@ Public Class Form_Dlg_EditColor
     ''' For example, 200, 80, 30 gives 200.
     ''' </summary>
     Private Function getMaxColorValue() As Integer
-        Dim mx As Integer
-        mx = Max(TrackBarRed.Value, TrackBarGreen.Value)
-        Return Max(mx, TrackBarBlue.Value)
+        Return Max(Max(TrackBarRed.Value, TrackBarGreen.Value), TrackBarBlue.Value)
 
     End Function
 

@@ -432,8 +432,7 @@ Public Class Form_Dlg_EditColorSchema
     End Sub
 
     Private Sub CMD_DeleteColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_DeleteColor.Click
-        Dim retColor As Cl_Colors.Cl_DartColor
-        retColor = currentColorSchema.deleteColor(ListBoxSchemaColors.SelectedItem)
+        currentColorSchema.deleteColor(ListBoxSchemaColors.SelectedItem)
         localColorList.ColorsChanged = True
         fillListBoxSchemaColors()
     End Sub
