@@ -9,7 +9,7 @@ Imports Microsoft.VisualBasic.FileIO
 Public Class Cl_FinishList
     Private FinishList As DataTable
 
-    Public Sub readLlist(ByRef fileName As String)
+    Public Sub readList(ByRef fileName As String)
 
         ' The table is rebuilt on every call, so a reload replaces the old list. Because it exists
         ' before the file is opened, a missing file still leaves an empty table, and findFinish
@@ -86,7 +86,7 @@ Public Class Cl_FinishList
 
     End Sub
     ''' <summary>
-    ''' readLlist must run first, because FinishList is Nothing before that. When no row matches,
+    ''' readList must run first, because FinishList is Nothing before that. When no row matches,
     ''' the function returns False and toDisplay is empty.
     ''' </summary>
     Public Function findFinish(ByVal rest As Int32, ByRef toDisplay As String) As Boolean

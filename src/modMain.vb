@@ -31,7 +31,7 @@ Public Module modMain
         End If
         colorList.selectColorSchema(My.Settings.colorSchema)
         finishList = New Cl_FinishList
-        finishList.readLlist(IO.Path.Combine(Application.StartupPath, "DartFinish.csv"))
+        finishList.readList(IO.Path.Combine(Application.StartupPath, "DartFinish.csv"))
 
         Do
             Using dlg As New DialogInitGame

@@ -18,7 +18,7 @@ Module TestGame
         colorList.readColorList(ProgramFile("DartColors.csv"))
         colorList.selectColorSchema("Klassisch")
         finishList = New Cl_FinishList
-        finishList.readLlist(ProgramFile("DartFinish.csv"))
+        finishList.readList(ProgramFile("DartFinish.csv"))
     End Sub
 
     Function StartGame(ByVal names As String(), ByVal marked As String,
