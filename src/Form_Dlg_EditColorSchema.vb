@@ -235,7 +235,7 @@ Public Class Form_Dlg_EditColorSchema
     Private Sub ListBoxSchemaColors_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ListBoxSchemaColors.DragDrop
 
         Dim geziehenObjekt As Cl_Colors.Cl_DartColor
-        Dim move As Integer
+        Dim targetIndex As Integer
         dim ziel as point
         dim loc as Point
         Dim colorSchema As Cl_Colors.Cl_DartColorSchema = localColorList.getCurrentColorSchema
@@ -245,25 +245,25 @@ Public Class Form_Dlg_EditColorSchema
         ' returns -1 below the last item: that drop puts the colour at the end.
         ziel = ListBoxSchemaColors.PointToClient(loc)
         'erster e ist screen.
-        move = ListBoxSchemaColors.IndexFromPoint(ziel)
-        If move < 0 Then move = ListBoxSchemaColors.Items.Count
+        targetIndex = ListBoxSchemaColors.IndexFromPoint(ziel)
+        If targetIndex < 0 Then targetIndex = ListBoxSchemaColors.Items.Count
         ' Mono's ListBox moves its selection along with the drag; the colour that moves is the one
         ' whose name MouseDown handed over.
         ListBoxSchemaColors.SelectedIndex = ListBoxSchemaColors.Items.IndexOf(e.Data.GetData(GetType(String)))
-        If move = ListBoxSchemaColors.SelectedIndex Then Exit Sub
+        If targetIndex = ListBoxSchemaColors.SelectedIndex Then Exit Sub
 
         geziehenObjekt = colorSchema.ColorCollection(ListBoxSchemaColors.SelectedIndex)
         ' The dragged colour always lands before the target. For A,B,C,D, dragging D onto B gives
         ' A,D,B,C.
-        If move < ListBoxSchemaColors.SelectedIndex Then
+        If targetIndex < ListBoxSchemaColors.SelectedIndex Then
             'geziehenes Obejkt nach voren verschieben
             colorSchema.ColorCollection.RemoveAt(ListBoxSchemaColors.SelectedIndex)
-            colorSchema.ColorCollection.Insert(move, geziehenObjekt)
+            colorSchema.ColorCollection.Insert(targetIndex, geziehenObjekt)
         Else
             colorSchema.ColorCollection.RemoveAt(ListBoxSchemaColors.SelectedIndex)
             ' After the removal the target has moved up one. For A,B,C,D, dragging A onto C gives
             ' B,A,C,D.
-            colorSchema.ColorCollection.Insert(IIf(move > 0, move - 1, 0), geziehenObjekt)
+            colorSchema.ColorCollection.Insert(IIf(targetIndex > 0, targetIndex - 1, 0), geziehenObjekt)
         End If
         localColorList.ColorsChanged = True
         fillListBoxSchemaColors()
@@ -276,14 +276,14 @@ Public Class Form_Dlg_EditColorSchema
     Private Sub ListBoxSchemaColors_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListBoxSchemaColors.MouseDown
         ' Static keeps its value between presses, so a drag starts only on every second press with
         ' a selection. DoDragDrop does not return until the drop ends.
-        Static iDrag As Boolean
+        Static dragStarted As Boolean
         If ListBoxSchemaColors.SelectedItem IsNot Nothing Then
             'Starte drag drop
-            If iDrag = False Then
-                iDrag = True
+            If dragStarted = False Then
+                dragStarted = True
                 ListBoxSchemaColors.DoDragDrop(ListBoxSchemaColors.SelectedItem, DragDropEffects.Move)
             Else
-                iDrag = False
+                dragStarted = False
             End If
         End If
     End Sub
