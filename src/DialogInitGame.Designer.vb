@@ -27,7 +27,7 @@ Partial Class DialogInitGame
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
         Me.CMD_OK = New System.Windows.Forms.Button()
         Me.Cancel_Button = New System.Windows.Forms.Button()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.CMD_Help = New System.Windows.Forms.Button()
         Me.TB_Startwert = New System.Windows.Forms.TextBox()
         Me.TB_Legs = New System.Windows.Forms.TextBox()
         Me.Label3 = New System.Windows.Forms.Label()
@@ -59,7 +59,7 @@ Partial Class DialogInitGame
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 81.0!))
         Me.TableLayoutPanel1.Controls.Add(Me.CMD_OK, 0, 0)
         Me.TableLayoutPanel1.Controls.Add(Me.Cancel_Button, 1, 0)
-        Me.TableLayoutPanel1.Controls.Add(Me.Button1, 2, 0)
+        Me.TableLayoutPanel1.Controls.Add(Me.CMD_Help, 2, 0)
         Me.TableLayoutPanel1.Location = New System.Drawing.Point(226, 596)
         Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
         Me.TableLayoutPanel1.RowCount = 1
@@ -88,15 +88,15 @@ Partial Class DialogInitGame
         Me.Cancel_Button.TabIndex = 6
         Me.Cancel_Button.Text = "Cancel"
         '
-        'Button1
+        'CMD_Help
         '
-        Me.Button1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.Button1.Location = New System.Drawing.Point(170, 3)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(67, 23)
-        Me.Button1.TabIndex = 13
-        Me.Button1.Text = "Hilfe"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.CMD_Help.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.CMD_Help.Location = New System.Drawing.Point(170, 3)
+        Me.CMD_Help.Name = "CMD_Help"
+        Me.CMD_Help.Size = New System.Drawing.Size(67, 23)
+        Me.CMD_Help.TabIndex = 13
+        Me.CMD_Help.Text = "Hilfe"
+        Me.CMD_Help.UseVisualStyleBackColor = True
         '
         'TB_Startwert
         '
@@ -321,7 +321,7 @@ Partial Class DialogInitGame
     Friend WithEvents CheckedListBoxPlayerNames As System.Windows.Forms.CheckedListBox
     Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
     Friend WithEvents CMD_OK As System.Windows.Forms.Button
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents CMD_Help As System.Windows.Forms.Button
     Friend WithEvents CheckBoxDoubleOut As System.Windows.Forms.CheckBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents GroupBoxAverageMode As System.Windows.Forms.GroupBox

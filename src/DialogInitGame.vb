@@ -144,7 +144,7 @@ Public Class DialogInitGame
         End If
     End Function
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub CMD_Help_Click(sender As Object, e As EventArgs) Handles CMD_Help.Click
 
         showHelp()
 

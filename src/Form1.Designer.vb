@@ -40,7 +40,7 @@ Partial Class Form1
         Me.ToolStripMenuItemEnd = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItemColors = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItemHelp = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuItemShowHelp = New System.Windows.Forms.ToolStripMenuItem()
         Me.ÜberDartcountToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.GroupBoxDarts.SuspendLayout()
         CType(Me.DGV1, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -184,16 +184,16 @@ Partial Class Form1
         '
         'ToolStripMenuItemHelp
         '
-        Me.ToolStripMenuItemHelp.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem2, Me.ÜberDartcountToolStripMenuItem})
+        Me.ToolStripMenuItemHelp.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItemShowHelp, Me.ÜberDartcountToolStripMenuItem})
         Me.ToolStripMenuItemHelp.Name = "ToolStripMenuItemHelp"
         Me.ToolStripMenuItemHelp.Size = New System.Drawing.Size(24, 20)
         Me.ToolStripMenuItemHelp.Text = "?"
         '
-        'ToolStripMenuItem2
+        'ToolStripMenuItemShowHelp
         '
-        Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
-        Me.ToolStripMenuItem2.Size = New System.Drawing.Size(155, 22)
-        Me.ToolStripMenuItem2.Text = "Hilfe"
+        Me.ToolStripMenuItemShowHelp.Name = "ToolStripMenuItemShowHelp"
+        Me.ToolStripMenuItemShowHelp.Size = New System.Drawing.Size(155, 22)
+        Me.ToolStripMenuItemShowHelp.Text = "Hilfe"
         '
         'ÜberDartcountToolStripMenuItem
         '
@@ -244,7 +244,7 @@ Partial Class Form1
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripMenuItemEnd As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItemNewGame As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemShowHelp As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ÜberDartcountToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
 End Class

@@ -218,7 +218,7 @@ Public Class Form1
 
         'stand indication below the datagridview, so PlayerCount cannot be greater 6
         If theGame.PlayerCount <= 6 Then
-            ' Stand boxes sit in one row below the grid, and hdlListBoxSize sizes their font with
+            ' Stand boxes sit in one row below the grid, and layoutControls sizes their font with
             ' 7 minus the player count, which needs six players or fewer.
             For Each player As Cl_Player In theGame
                 'check if textbox with that name still exists in the control of the form, if so set highLight to initial state
@@ -326,20 +326,20 @@ Public Class Form1
 
     'start adjustment of size of DGV side after full resizeing or maximizing the form
     Private Sub Form1_ResizeEnd(sender As Object, e As System.EventArgs) Handles Me.ResizeEnd
-        hdlListBoxSize()
+        layoutControls()
     End Sub
 
-#Region "Adjust  all GUI metrics handled from here in later versions an being modularized"
+#Region "Adjust all GUI metrics"
     'adjusts all GUI elements while the form's size is changed
     Private Sub Form1_SizeChanged(sender As Object, e As System.EventArgs) Handles Me.SizeChanged
-        hdlListBoxSize()
+        layoutControls()
     End Sub
 
     ''' <summary>
     ''' Lays out all controls from the client size: the grid fills the right 80 percent and the
     ''' group boxes stack on the left. Runs on every size change and at the end of a resize.
     ''' </summary>
-    Private Sub hdlListBoxSize()
+    Private Sub layoutControls()
         DGV1.SuspendLayout()
 
         'set datagridview
@@ -378,9 +378,9 @@ Public Class Form1
         TB_Dart1.Top = GroupBoxDarts.ClientRectangle.Top + myFont.Height
         ' The three dart boxes share the box's client height, less half a font height, in equal
         ' steps.
-        Dim tbHeigth As Integer = CInt((GroupBoxDarts.ClientRectangle.Height - (myFont.Height / 2)) / 3)
-        TB_Dart2.Top = TB_Dart1.Top + tbHeigth
-        TB_Dart3.Top = TB_Dart2.Top + tbHeigth
+        Dim tbHeight As Integer = CInt((GroupBoxDarts.ClientRectangle.Height - (myFont.Height / 2)) / 3)
+        TB_Dart2.Top = TB_Dart1.Top + tbHeight
+        TB_Dart3.Top = TB_Dart2.Top + tbHeight
 
         TB_Dart1.Left = CInt(GroupBoxDarts.ClientRectangle.Left + GroupBoxDarts.ClientRectangle.Width / 50)
         TB_Dart2.Left = CInt(GroupBoxDarts.ClientRectangle.Left + GroupBoxDarts.ClientRectangle.Width / 50)
@@ -504,7 +504,7 @@ Public Class Form1
 #End Region
 
 
-#Region "buisiness"
+#Region "business"
 
     'all GUI logic for average handling in one sub()
     Private Sub displayAverage(ByVal player As Cl_Player)
@@ -975,10 +975,10 @@ Public Class Form1
             ' never remains. Example: 40 left, darts of 20 and 25 give -5; afterwards the player's
             ' D and Wurf cells hold 0 and Punkte holds 40.
             'reset all to zero
-            For iGameCount As Integer = 0 To DGV1.Columns.Count - 1
+            For iColumn As Integer = 0 To DGV1.Columns.Count - 1
                 ' The name follows the first space of the column name, so "Tom" leaves "Big Tom" alone.
-                If DGV1.Rows(DGV1.RowCount - 1).Cells(iGameCount).OwningColumn.Name.Split(New Char() {" "c}, 2)(1) = theGame.getCurrentPLayer.Name Then
-                    DGV1.Rows(DGV1.RowCount - 1).Cells(iGameCount).Value = 0
+                If DGV1.Rows(DGV1.RowCount - 1).Cells(iColumn).OwningColumn.Name.Split(New Char() {" "c}, 2)(1) = theGame.getCurrentPLayer.Name Then
+                    DGV1.Rows(DGV1.RowCount - 1).Cells(iColumn).Value = 0
                 End If
                 'restore the points before the turn
                 DGV1.Rows(DGV1.RowCount - 1).Cells("Punkte " & theGame.getCurrentPLayer.Name).Value = lastPoints
@@ -1068,7 +1068,7 @@ Public Class Form1
             ' every PointsAfterDarts to the start value and the leftover points would be lost.
             Dim loser As String = findloser()
             setInitValues(loser)
-            hdlListBoxSize()
+            layoutControls()
             Return False
         End If
     End Function
@@ -1080,7 +1080,7 @@ Public Class Form1
     ''' </summary>
     Private Function findloser() As String
         Dim Punkte As Integer = 0
-        Dim winnerName As String = ""
+        Dim loserName As String = ""
         If theGame.PlayerCount = 1 Then
             Return theGame(0).Name
         Else
@@ -1088,19 +1088,19 @@ Public Class Form1
                 If Not player Is Nothing Then
                     If Punkte < player.PointsAfterDarts Then
                         Punkte = player.PointsAfterDarts
-                        winnerName = player.Name
+                        loserName = player.Name
                     End If
                 End If
             Next
-            MessageBox.Show(winnerName + " hatte die meisten Punkte übrig." + ControlChars.CrLf + "Sie/Er beginnt jetzt.")
+            MessageBox.Show(loserName + " hatte die meisten Punkte übrig." + ControlChars.CrLf + "Sie/Er beginnt jetzt.")
         End If
 
-        Return winnerName
+        Return loserName
     End Function
 
 #Region "init"
     ''' <summary>
-    ''' Order matters: setInitValues creates the average textboxes, hdlListBoxSize lays them out,
+    ''' Order matters: setInitValues creates the average textboxes, layoutControls lays them out,
     ''' and resetAverage looks them up by name through displayAverage.
     ''' </summary>
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -1109,7 +1109,7 @@ Public Class Form1
 
         setInitValues()
 
-        hdlListBoxSize()
+        layoutControls()
 
         resetAverage()
 
@@ -1119,7 +1119,7 @@ Public Class Form1
 
 #End Region
 #End Region
-#Region "MenuStiffs"
+#Region "MenuStuff"
 
     ''' <summary>
     ''' The menu is rebuilt from scratch each time, so schemas added in the edit dialog appear. Each
@@ -1156,7 +1156,7 @@ Public Class Form1
     Private Sub editColorSchema_Click(sender As Object, e As System.EventArgs)
         ' The current schema name is kept before the dialog so the same schema can be selected
         ' again after the menu is rebuilt.
-        Dim itname As String = colorList.getCurrentColorSchema.SchemaName
+        Dim schemaName As String = colorList.getCurrentColorSchema.SchemaName
 
         Dim mydlg = New Form_Dlg_EditColorSchema
         ' The reset button is offered only while custom colours are in use.
@@ -1171,8 +1171,8 @@ Public Class Form1
 
         mydlg.ShowDialog()
         initColorMenu()
-        colorList.selectColorSchema(itname)
-        setColors(itname)
+        colorList.selectColorSchema(schemaName)
+        setColors(schemaName)
     End Sub
 
 #End Region
@@ -1226,7 +1226,7 @@ Public Class Form1
         ' Same order as at load, so the average textboxes exist before resetAverage looks them up.
         initApp()
         setInitValues()
-        hdlListBoxSize()
+        layoutControls()
 
         resetAverage()
         For Each var As Cl_Player In theGame
@@ -1285,7 +1285,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub ToolStripMenuItem2_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItem2.Click
+    Private Sub ToolStripMenuItemShowHelp_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItemShowHelp.Click
         showHelp()
     End Sub
 

@@ -23,9 +23,9 @@ Public Class WindowTests
         Dim form As Form1 = StartGame({"Anna", "Bert"}, "Anna")
         Dim setupDialog As New DialogInitGame
         Try
-            form.ToolStripMenuItem2.PerformClick()
+            form.ToolStripMenuItemShowHelp.PerformClick()
             setupDialog.Show()
-            setupDialog.Button1.PerformClick()
+            setupDialog.CMD_Help.PerformClick()
             Dim helpWindows As Form_HelpBrowser() = Application.OpenForms.OfType(Of Form_HelpBrowser)().ToArray()
             Assert.Equal(2, helpWindows.Length)
             For Each help As Form_HelpBrowser In helpWindows
